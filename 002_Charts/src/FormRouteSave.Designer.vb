@@ -1,0 +1,150 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FormRouteSave
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+    Friend WithEvents LabelInstruction As System.Windows.Forms.Label
+    Friend WithEvents ButtonNewFolder As System.Windows.Forms.Button
+    Friend WithEvents ButtonCancel As System.Windows.Forms.Button
+    Friend WithEvents ButtonOK As System.Windows.Forms.Button
+    Friend WithEvents LabelFolder As System.Windows.Forms.Label
+    Friend WithEvents LabelName As System.Windows.Forms.Label
+    Friend WithEvents TextBoxName As System.Windows.Forms.TextBox
+    Public WithEvents TreeViewFolder As System.Windows.Forms.TreeView
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(FormRouteSave))
+        Me.LabelInstruction = New System.Windows.Forms.Label
+        Me.ButtonNewFolder = New System.Windows.Forms.Button
+        Me.ButtonCancel = New System.Windows.Forms.Button
+        Me.ButtonOK = New System.Windows.Forms.Button
+        Me.LabelFolder = New System.Windows.Forms.Label
+        Me.LabelName = New System.Windows.Forms.Label
+        Me.TextBoxName = New System.Windows.Forms.TextBox
+        Me.TreeViewFolder = New System.Windows.Forms.TreeView
+        Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.SuspendLayout()
+        '
+        'LabelInstruction
+        '
+        Me.LabelInstruction.Location = New System.Drawing.Point(16, 16)
+        Me.LabelInstruction.Name = "LabelInstruction"
+        Me.LabelInstruction.Size = New System.Drawing.Size(336, 32)
+        Me.LabelInstruction.TabIndex = 15
+        Me.LabelInstruction.Text = "Enter a name and pick a folder for the route. New folders can be created by click" & _
+            "ing the button below. To save the route, click OK."
+        '
+        'ButtonNewFolder
+        '
+        Me.ButtonNewFolder.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.ButtonNewFolder.Location = New System.Drawing.Point(264, 256)
+        Me.ButtonNewFolder.Name = "ButtonNewFolder"
+        Me.ButtonNewFolder.Size = New System.Drawing.Size(88, 24)
+        Me.ButtonNewFolder.TabIndex = 14
+        Me.ButtonNewFolder.Text = "New Folder..."
+        '
+        'ButtonCancel
+        '
+        Me.ButtonCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.ButtonCancel.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.ButtonCancel.Location = New System.Drawing.Point(264, 88)
+        Me.ButtonCancel.Name = "ButtonCancel"
+        Me.ButtonCancel.Size = New System.Drawing.Size(88, 24)
+        Me.ButtonCancel.TabIndex = 13
+        Me.ButtonCancel.Text = "Cancel"
+        '
+        'ButtonOK
+        '
+        Me.ButtonOK.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.ButtonOK.Location = New System.Drawing.Point(264, 56)
+        Me.ButtonOK.Name = "ButtonOK"
+        Me.ButtonOK.Size = New System.Drawing.Size(88, 24)
+        Me.ButtonOK.TabIndex = 12
+        Me.ButtonOK.Text = "OK"
+        '
+        'LabelFolder
+        '
+        Me.LabelFolder.Location = New System.Drawing.Point(16, 88)
+        Me.LabelFolder.Name = "LabelFolder"
+        Me.LabelFolder.Size = New System.Drawing.Size(40, 16)
+        Me.LabelFolder.TabIndex = 11
+        Me.LabelFolder.Text = "Folder"
+        '
+        'LabelName
+        '
+        Me.LabelName.Location = New System.Drawing.Point(16, 56)
+        Me.LabelName.Name = "LabelName"
+        Me.LabelName.Size = New System.Drawing.Size(40, 21)
+        Me.LabelName.TabIndex = 10
+        Me.LabelName.Text = "Name"
+        Me.LabelName.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'TextBoxName
+        '
+        Me.TextBoxName.Location = New System.Drawing.Point(64, 56)
+        Me.TextBoxName.Name = "TextBoxName"
+        Me.TextBoxName.Size = New System.Drawing.Size(192, 20)
+        Me.TextBoxName.TabIndex = 9
+        Me.TextBoxName.Text = ""
+        '
+        'TreeViewFolder
+        '
+        Me.TreeViewFolder.HideSelection = False
+        Me.TreeViewFolder.ImageList = Me.ImageList1
+        Me.TreeViewFolder.Location = New System.Drawing.Point(64, 88)
+        Me.TreeViewFolder.Name = "TreeViewFolder"
+        Me.TreeViewFolder.SelectedImageIndex = 1
+        Me.TreeViewFolder.ShowLines = False
+        Me.TreeViewFolder.ShowRootLines = False
+        Me.TreeViewFolder.Size = New System.Drawing.Size(192, 192)
+        Me.TreeViewFolder.TabIndex = 8
+        '
+        'ImageList1
+        '
+        Me.ImageList1.ImageSize = New System.Drawing.Size(16, 16)
+        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
+        '
+        'FormRouteSave
+        '
+        Me.AcceptButton = Me.ButtonOK
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.CancelButton = Me.ButtonCancel
+        Me.ClientSize = New System.Drawing.Size(370, 296)
+        Me.Controls.Add(Me.LabelInstruction)
+        Me.Controls.Add(Me.ButtonNewFolder)
+        Me.Controls.Add(Me.ButtonCancel)
+        Me.Controls.Add(Me.ButtonOK)
+        Me.Controls.Add(Me.LabelFolder)
+        Me.Controls.Add(Me.LabelName)
+        Me.Controls.Add(Me.TextBoxName)
+        Me.Controls.Add(Me.TreeViewFolder)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.HelpButton = True
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "FormRouteSave"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Save Route"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class
