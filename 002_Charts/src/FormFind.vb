@@ -329,8 +329,8 @@ Public Class FormFind
                     ' Only open the chart if the user actually has access to it.
                     If AccessAirport(jtmpChart.Airport) = True Then
 
-                        OpenChart(jtmpChart)
-                        LocateChart(jtmpChart)
+                        ModAirportChartHandler.OpenChart(jtmpChart)
+                        ModAirportChartHandler.LocateChart(jtmpChart)
 
                     End If
 

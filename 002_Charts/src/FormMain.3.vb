@@ -16,7 +16,7 @@ Partial Public Class FormMain
 
 #Region "Global Variables"
     Private strSubscriptionName As String = "Charts Subscription"
-    Private blDownloadItemsExist As Boolean = False
+    Friend blDownloadItemsExist As Boolean = False
     Private blIsInstalling As Boolean = False
     Private blIsBuffering As Boolean = False
     ''' <summary>
@@ -36,7 +36,7 @@ Partial Public Class FormMain
     Public strLogFileName As String = System.DateTime.Now.ToString("yyyyMMdd-Hmm") + ".log"
 
     Public frameworkLoadingCompleted As Boolean = False
-    Private blHasInstalledIndexNow As Boolean = False
+    Friend blHasInstalledIndexNow As Boolean = False
 #End Region
 
 #Region "Login-Dialog"
@@ -55,9 +55,9 @@ Partial Public Class FormMain
     ''' A VB bound of 19 gives indices 0 to 19, so each direction holds 20 entries. Any loop or
     ''' shift over these arrays must stop at 19 or at UBound.
     ''' </summary>
-    Dim arAirportChartHistoryBack(19) As AirportChart, arAirportChartHistoryForward(19) As AirportChart
-    Dim arEnrouteChartHistoryBack(19) As EnrouteChart, arEnrouteChartHistoryForward(19) As EnrouteChart
-    Dim objCurrentlyLoadedAirportChart As AirportChart = Nothing, objCurrentlyLoadedEnrouteChart As EnrouteChart = Nothing
+    Friend arAirportChartHistoryBack(19) As AirportChart, arAirportChartHistoryForward(19) As AirportChart
+    Friend arEnrouteChartHistoryBack(19) As EnrouteChart, arEnrouteChartHistoryForward(19) As EnrouteChart
+    Friend objCurrentlyLoadedAirportChart As AirportChart = Nothing
     ''' <summary>
     ''' These are VB Collections, so item indices start at 1, not 0.
     ''' </summary>
@@ -72,30 +72,30 @@ Partial Public Class FormMain
     ''' A bound of -1 declares an empty array rather than Nothing. Length is 0 and For Each runs no
     ''' passes until the array is replaced.
     ''' </summary>
-    Dim arAirportChartList(-1) As AirportChart, arOnlineAirportList(-1) As Airport
+    Friend arAirportChartList(-1) As AirportChart, arOnlineAirportList(-1) As Airport
 #End Region
 
 #Region "VLC Control"
-    Dim strUserName As String = "", strAccessToken As String = Nothing
-    Dim blSuppressLoggingErrors As Boolean = False
-    Private blHasSyncedOnce As Boolean = False
+    Friend strUserName As String = ""
+    Friend blSuppressLoggingErrors As Boolean = False
+    Friend blHasSyncedOnce As Boolean = False
     Private blOnlineContentsInitialized As Boolean = False
-    Dim blHaveJustRestoredDefaultDatabase As Boolean = False
+    Friend blHaveJustRestoredDefaultDatabase As Boolean = False
 #End Region
 
 #End Region
 
 #Region "Content-Open & Installation"
-    Private doPerformDownloads As Boolean = False
+    Friend doPerformDownloads As Boolean = False
 #End Region
 
 #Region "Subscription"
-    Dim arOdi As New Generic.List(Of OtherDownloadItem)
-    Dim arSubscriptions As New Generic.List(Of OAuthUserAccessObject)
+    Friend arOdi As New Generic.List(Of OtherDownloadItem)
+    Friend arSubscriptions As New Generic.List(Of OAuthUserAccessObject)
 #End Region
 
-    Dim strEnrouteChartPrintOption As String = ""
-    Dim blSubscription As Boolean = False
+    Friend strEnrouteChartPrintOption As String = ""
+    Friend blSubscription As Boolean = False
 
 #End Region
 

@@ -267,7 +267,7 @@ Partial Public Class FormMain
 		Else If e.Button Is ToolBarButtonRouteImport Then
 			ImportRoute()
 		Else If e.Button Is ToolBarButtonRouteSave Then
-			SaveRoute(objCurrentRoute)
+			ModApplicationHandler.SaveRoute(objCurrentRoute)
 		Else if e.Button Is ToolBarButtonRouteProperties And TypeOf TreeViewRoutes.SelectedNode.Tag Is Airport Then
 			objCurrentRoute = EditRouteAirport(objCurrentRoute, Init.Framework.TreeViewRoutes.SelectedNode.Parent.Tag, CType(TreeViewRoutes.SelectedNode.Tag, Airport))
 			PrintRoute(objCurrentRoute)

@@ -459,15 +459,15 @@ Partial Public Class FormMain
     '-------------------------------------------------
 
     Private Sub AllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AllToolStripMenuItem.Click
-        PrintAirportListByCountry(0)
+        ModDatabaseHandler.PrintAirportListByCountry(0)
     End Sub
 
     Private Sub OnlyOutdatedToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OnlyOutdatedToolStripMenuItem.Click
-        PrintAirportListByCountry(1)
+        ModDatabaseHandler.PrintAirportListByCountry(1)
     End Sub
 
     Private Sub OnlyLocalToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OnlyLocalToolStripMenuItem.Click
-        PrintAirportListByCountry(2)
+        ModDatabaseHandler.PrintAirportListByCountry(2)
 
     End Sub
 

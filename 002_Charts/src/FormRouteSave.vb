@@ -64,7 +64,7 @@ Public Class FormRouteSave
         Route.Folder = CType(TreeViewFolder.SelectedNode.Tag, RouteFolder)
         ' The result of SaveRoute replaces the field, so the menu and PrintRoute see the saved
         ' route.
-        Route = SaveRoute(Route)
+        Route = ModDatabaseHandler.SaveRoute(Route)
         CreateRoutesMenu()
         PrintRoute(Route)
         Me.Close()

@@ -36,7 +36,7 @@ Public Class FormRoutesOrganizeMoveToFolder
             ' saved.
             Dim R As Route = Init.RoutesOrganize.TreeViewRoutes.SelectedNode.Tag
             R.Folder.FolderID = TargetFolderID
-            SaveRoute(R)
+            ModDatabaseHandler.SaveRoute(R)
             Init.RoutesOrganize.PrintRoutes()
             Me.Close()
         End If

@@ -24,7 +24,7 @@ Public Class FormRoutesOrganizeRename
         SelectedObject = Init.RoutesOrganize.TreeViewRoutes.SelectedNode.Tag
         If TypeOf SelectedObject Is Route Then
             SelectedObject.RouteName = TextBoxName.Text
-            SaveRoute(SelectedObject)
+            ModDatabaseHandler.SaveRoute(SelectedObject)
         ElseIf TypeOf SelectedObject Is RouteFolder Then
             ' The folder keeps its parent ID, so this update changes only the name.
             UpdateRouteFolder(SelectedObject.FolderID, TextBoxName.Text, SelectedObject.ParentFolderID)

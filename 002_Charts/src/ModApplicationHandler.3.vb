@@ -437,7 +437,7 @@ Partial Module ModApplicationHandler
             Dim destDlg As New SaveFileDialog()
             destDlg.Filter = "DAT File (*.dat)|*.dat"
             ' Month and day are not zero-padded in the suggested file name.
-            destDlg.FileName = "Charts_AirportChartDatabase_" & Year(Now) & "-" & Month(Now) & "-" & Day(Now)
+            destDlg.FileName = "Charts_AirportChartDatabase_" & Year(Now) & "-" & Month(Now) & "-" & DateAndTime.Day(Now)
 
             ' An empty or no-longer-existing backup path falls back to the Documents folder.
             strPath = GetProductSetting("defaultBackupPath").ToString
@@ -481,7 +481,7 @@ Partial Module ModApplicationHandler
             Dim destDlg As New SaveFileDialog()
             destDlg.Filter = "DAT File (*.dat)|*.dat"
             ' Month and day are not zero-padded in the suggested file name.
-            destDlg.FileName = "Charts_EnrouteChartDatabase_" & Year(Now) & "-" & Month(Now) & "-" & Day(Now)
+            destDlg.FileName = "Charts_EnrouteChartDatabase_" & Year(Now) & "-" & Month(Now) & "-" & DateAndTime.Day(Now)
 
             strPath = GetProductSetting("defaultBackupPath").ToString
             If strPath.Length > 0 Then
@@ -522,7 +522,7 @@ Partial Module ModApplicationHandler
             Dim destDlg As New SaveFileDialog()
             destDlg.Filter = "DAT File (*.dat)|*.dat"
             ' Month and day are not zero-padded in the suggested file name.
-            destDlg.FileName = "Charts_VideoDatabase_" & Year(Now) & "-" & Month(Now) & "-" & Day(Now)
+            destDlg.FileName = "Charts_VideoDatabase_" & Year(Now) & "-" & Month(Now) & "-" & DateAndTime.Day(Now)
 
             strPath = GetProductSetting("defaultBackupPath").ToString
             If strPath.Length > 0 Then

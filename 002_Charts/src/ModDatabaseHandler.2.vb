@@ -277,7 +277,7 @@ catchError:
                                 "tblChart AS ch " & _
                            "WHERE co.countryCode = a.countryCode " & _
                            "AND a.icaoCode = ch.icaoCode " & _
-                           "AND ch.chartCode = '" & FormatSQLString(strChartCode) & "'" & strChartSelectionRestriction
+                           "AND ch.chartCode = '" & FormatSQLString(strChartCode) & "'" & Framework.strChartSelectionRestriction
             objOleDbDataReader = .ExecuteReader()
         End With
 
@@ -358,7 +358,7 @@ catchError:
                                  "AND EXISTS(SELECT ch.chartCode " & _
                                             "FROM tblChart AS ch " & _
                                             "WHERE ch.icaoCode = a.icaoCode " & _
-                                              strChartSelectionRestriction & ") "
+                                              Framework.strChartSelectionRestriction & ") "
         If includeIndex Then
             strSQL &= "UNION " & _
                 "SELECT aoi.icaoCode, aoi.iataCode, aoi.airportName, aoi.cityName, aoi.countryCode, aoi.countryName, " & _

@@ -629,7 +629,7 @@ err_:
         dbDataReader = Nothing
 
         If Not objSelectedChart Is Nothing Then
-            LocateChart(objSelectedChart)
+            ModEnrouteChartHandler.LocateChart(objSelectedChart)
         Else
             If Init.Framework.TreeViewEnrouteCharts.Nodes.Count > 0 Then
                 ' With nothing to restore, the tree is scrolled to the first region node.

@@ -1199,7 +1199,7 @@ Module ModFileHandler
         Dim sFilePath, sEntryName As String
         Dim arPathSplit() As String
         Dim intCount As Integer = 1
-        Dim objChecksum As New ICSharpCode.SharpZipLib.Checksums.Crc32
+        Dim objChecksum As New ICSharpCode.SharpZipLib.Checksum.Crc32
         Dim strDataItemID As String
         Dim objTestStream As ZipFile
         Dim objEntry As ZipEntry
