@@ -192,6 +192,16 @@ namespace EvlaLio
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [DispId(0x00000018)]
         public virtual extern void GetEx([MarshalAs(UnmanagedType.Struct)] ref object RequestHeaders, [MarshalAs(UnmanagedType.Struct)] ref object Content, [Optional, MarshalAs(UnmanagedType.Struct)] ref object ResponseHeaders, [Optional, MarshalAs(UnmanagedType.BStr)] string Username, [Optional, MarshalAs(UnmanagedType.BStr)] string Password);
+
+        public virtual extern string Url { [DispId(1)] get; [DispId(1)] set; }
+        public virtual extern string UserAgent { [DispId(2)] get; [DispId(2)] set; }
+        public virtual extern string Proxy { [DispId(3)] get; [DispId(3)] set; }
+        public virtual extern string ProxyUsername { [DispId(4)] get; [DispId(4)] set; }
+        public virtual extern string ProxyPassword { [DispId(5)] get; [DispId(5)] set; }
+
+        public virtual extern event _IHttpEvents_StateEventHandler State;
+        public virtual extern event _IHttpEvents_ProgressEventHandler Progress;
+        public virtual extern event _IHttpEvents_ErrorEventHandler Error;
     }   // class HttpClass
 
 
@@ -232,7 +242,34 @@ namespace EvlaLio
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [DispId(0x00000018)]
         void GetEx([MarshalAs(UnmanagedType.Struct)] ref object RequestHeaders, [MarshalAs(UnmanagedType.Struct)] ref object Content, [Optional, MarshalAs(UnmanagedType.Struct)] ref object ResponseHeaders, [Optional, MarshalAs(UnmanagedType.BStr)] string Username, [Optional, MarshalAs(UnmanagedType.BStr)] string Password);
+
+        // The connection properties that AxHttp passes on (Url, UserAgent, "host:port" Proxy and
+        // its credentials), appended after the methods.
+        [DispId(1)] string Url { get; set; }
+        [DispId(2)] string UserAgent { get; set; }
+        [DispId(3)] string Proxy { get; set; }
+        [DispId(4)] string ProxyUsername { get; set; }
+        [DispId(5)] string ProxyPassword { get; set; }
     }   // interface IHttp
+
+
+    [ComImport()]
+    [GuidAttribute("C8B8BAC1-9451-11D2-BA66-0040053687FE")]
+    [CoClass(typeof(HttpClass))]
+    public interface Http : IHttp, _IHttpEvents_Event
+    {
+    }   // interface Http
+
+
+    [ComEventInterface(typeof(_IHttpEvents), typeof(_IHttpEvents_EventProvider))]
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
+    [ComVisible(false)]
+    public interface _IHttpEvents_Event
+    {
+        event _IHttpEvents_StateEventHandler State;
+        event _IHttpEvents_ProgressEventHandler Progress;
+        event _IHttpEvents_ErrorEventHandler Error;
+    }   // interface _IHttpEvents_Event
 
 
     /// <summary>
