@@ -79,7 +79,7 @@ Partial Public Class FormMain
     ''' DownloadQueueManagerThread must send table, label and progress updates back through Invoke.
     ''' A direct call raises a cross-thread InvalidOperationException when run under the debugger.
     ''' </summary>
-    Public dqm As DownloadQueueManager
+    Public dqm As New DownloadQueueManager
 
 
 #Region "Windows Form Designer generated code "

@@ -961,6 +961,7 @@ Partial Module ModApplicationHandler
 
         'Start process immediately
         Init.Framework.doPerformDownloads = True
+        Init.Framework.dqm.Start()
 
     End Sub
 
