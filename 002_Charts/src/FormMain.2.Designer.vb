@@ -105,7 +105,18 @@ Partial Class FormMain
         Me.ContextMenuToolbarFind = New System.Windows.Forms.ContextMenu
         Me.ToolBarButtonGoToAirport = New System.Windows.Forms.ToolBarButton
         Me.ContextMenuListViewAirportCharts = New System.Windows.Forms.ContextMenu
+        Me.MenuItemAirportChartOpen = New System.Windows.Forms.MenuItem
+        Me.MenuItemAirportChartBookmark = New System.Windows.Forms.MenuItem
+        Me.MenuItemAirportChartNote = New System.Windows.Forms.MenuItem
         Me.ContextMenuTreeViewRoutes = New System.Windows.Forms.ContextMenu
+        Me.MenuItemRoutesCreate = New System.Windows.Forms.MenuItem
+        Me.MenuItemRoutesOrganize = New System.Windows.Forms.MenuItem
+        Me.MenuItemRoutesSeparator = New System.Windows.Forms.MenuItem
+        Me.MenuItemAirportFind = New System.Windows.Forms.MenuItem
+        Me.MenuItemChartFind = New System.Windows.Forms.MenuItem
+        Me.MenuItemRouteAirportEdit = New System.Windows.Forms.MenuItem
+        Me.MenuItemRouteAirportRemove = New System.Windows.Forms.MenuItem
+        Me.MenuItemRouteAirportOpen = New System.Windows.Forms.MenuItem
         Me.PanelMenuBorder = New System.Windows.Forms.Panel
         Me.PanelMenuBorder2 = New System.Windows.Forms.Panel
         Me.StatusBarAirportCharts = New System.Windows.Forms.StatusBar
@@ -660,6 +671,25 @@ Partial Class FormMain
         Me.ListViewAirportChartsChartDescription.Text = "Chart Description"
         Me.ListViewAirportChartsChartDescription.Width = 300
         '
+        'ContextMenuListViewAirportCharts
+        '
+        Me.ContextMenuListViewAirportCharts.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemAirportChartOpen, Me.MenuItemAirportChartBookmark, Me.MenuItemAirportChartNote})
+        '
+        'MenuItemAirportChartOpen
+        '
+        Me.MenuItemAirportChartOpen.Index = 0
+        Me.MenuItemAirportChartOpen.Text = "Open"
+        '
+        'MenuItemAirportChartBookmark
+        '
+        Me.MenuItemAirportChartBookmark.Index = 1
+        Me.MenuItemAirportChartBookmark.Text = "Add Bookmark..."
+        '
+        'MenuItemAirportChartNote
+        '
+        Me.MenuItemAirportChartNote.Index = 2
+        Me.MenuItemAirportChartNote.Text = "Add Note..."
+        '
         'ToolStrip1
         '
         Me.ToolStrip1.Dock = System.Windows.Forms.DockStyle.Bottom
@@ -1123,6 +1153,28 @@ Partial Class FormMain
         '
         'ContextMenuToolbarRoutes
         '
+        Me.ContextMenuToolbarRoutes.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemRoutesCreate, Me.MenuItemRoutesOrganize, Me.MenuItemRoutesSeparator})
+        '
+        'MenuItemRoutesCreate
+        '
+        Me.MenuExtenderMain.SetImageIndex(Me.MenuItemRoutesCreate, -1)
+        Me.MenuItemRoutesCreate.Index = 0
+        Me.MenuExtenderMain.SetTag(Me.MenuItemRoutesCreate, Nothing)
+        Me.MenuItemRoutesCreate.Text = "New Route"
+        '
+        'MenuItemRoutesOrganize
+        '
+        Me.MenuExtenderMain.SetImageIndex(Me.MenuItemRoutesOrganize, -1)
+        Me.MenuItemRoutesOrganize.Index = 1
+        Me.MenuExtenderMain.SetTag(Me.MenuItemRoutesOrganize, Nothing)
+        Me.MenuItemRoutesOrganize.Text = "Organize Routes"
+        '
+        'MenuItemRoutesSeparator
+        '
+        Me.MenuExtenderMain.SetImageIndex(Me.MenuItemRoutesSeparator, -1)
+        Me.MenuItemRoutesSeparator.Index = 2
+        Me.MenuExtenderMain.SetTag(Me.MenuItemRoutesSeparator, Nothing)
+        Me.MenuItemRoutesSeparator.Text = "-"
         '
         'ToolBarButtonFind
         '
@@ -1134,6 +1186,46 @@ Partial Class FormMain
         '
         'ContextMenuToolbarFind
         '
+        Me.ContextMenuToolbarFind.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemAirportFind, Me.MenuItemChartFind})
+        '
+        'MenuItemAirportFind
+        '
+        Me.MenuExtenderMain.SetImageIndex(Me.MenuItemAirportFind, -1)
+        Me.MenuItemAirportFind.Index = 0
+        Me.MenuExtenderMain.SetTag(Me.MenuItemAirportFind, Nothing)
+        Me.MenuItemAirportFind.Text = "Find Airports"
+        '
+        'MenuItemChartFind
+        '
+        Me.MenuExtenderMain.SetImageIndex(Me.MenuItemChartFind, -1)
+        Me.MenuItemChartFind.Index = 1
+        Me.MenuExtenderMain.SetTag(Me.MenuItemChartFind, Nothing)
+        Me.MenuItemChartFind.Text = "Find Charts"
+        '
+        'ContextMenuTreeViewRoutes
+        '
+        Me.ContextMenuTreeViewRoutes.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemRouteAirportEdit, Me.MenuItemRouteAirportRemove, Me.MenuItemRouteAirportOpen})
+        '
+        'MenuItemRouteAirportEdit
+        '
+        Me.MenuExtenderMain.SetImageIndex(Me.MenuItemRouteAirportEdit, -1)
+        Me.MenuItemRouteAirportEdit.Index = 0
+        Me.MenuExtenderMain.SetTag(Me.MenuItemRouteAirportEdit, Nothing)
+        Me.MenuItemRouteAirportEdit.Text = "Edit airport"
+        '
+        'MenuItemRouteAirportRemove
+        '
+        Me.MenuExtenderMain.SetImageIndex(Me.MenuItemRouteAirportRemove, -1)
+        Me.MenuItemRouteAirportRemove.Index = 1
+        Me.MenuExtenderMain.SetTag(Me.MenuItemRouteAirportRemove, Nothing)
+        Me.MenuItemRouteAirportRemove.Text = "Remove airport"
+        '
+        'MenuItemRouteAirportOpen
+        '
+        Me.MenuExtenderMain.SetImageIndex(Me.MenuItemRouteAirportOpen, -1)
+        Me.MenuItemRouteAirportOpen.Index = 2
+        Me.MenuExtenderMain.SetTag(Me.MenuItemRouteAirportOpen, Nothing)
+        Me.MenuItemRouteAirportOpen.Text = "Open airport"
         '
         'ToolBarButtonGoToAirport
         '

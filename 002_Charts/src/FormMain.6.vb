@@ -202,11 +202,11 @@ Partial Public Class FormMain
 		ModEnrouteChartHandler.GoForward(contextMenuItem.Index)
 	End Sub
 	
-	Public Sub MenuItemBookmarksAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+	Public Sub MenuItemBookmarksAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
 		AddBookmark(Init.Framework.objCurrentlyLoadedAirportChart)
 	End Sub
 
-	Public Sub MenuItemBookmarksOrganize_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+	Public Sub MenuItemBookmarksOrganize_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
 		OrganizeBookmarks()
 	End Sub
 
@@ -227,7 +227,7 @@ Partial Public Class FormMain
 		End If
 	End Sub
 
-	Public Sub ContextMenuListViewAirportCharts_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+	Public Sub ContextMenuListViewAirportCharts_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemAirportChartOpen.Click, MenuItemAirportChartBookmark.Click, MenuItemAirportChartNote.Click
 		Dim contextMenuItem As System.Windows.Forms.MenuItem = CType(sender, System.Windows.Forms.MenuItem)
 		If ListViewAirportCharts.SelectedItems.Count = 1 And TypeOf ListViewAirportCharts.SelectedItems(0).Tag Is AirportChart Then
 			Dim objChart As AirportChart = ListViewAirportCharts.SelectedItems(0).Tag
@@ -243,14 +243,14 @@ Partial Public Class FormMain
 		End If
 	End Sub
 
-	Public Sub MenuItemRoutesCreate_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+	Public Sub MenuItemRoutesCreate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemRoutesCreate.Click
 		PanelAirportChartsLeft.Visible = True
 		AirportChartPanelToolStripMenuItem.Checked = True
 		TabControlAirportChartsMain.SelectedTab = TabPageAirportChartsMainRoutes
 		CreateNewRoute()
 	End Sub
 
-	Public Sub MenuItemRoutesOrganize_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+	Public Sub MenuItemRoutesOrganize_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemRoutesOrganize.Click
 		OrganizeRoutes()
 	End Sub
 
@@ -289,7 +289,7 @@ Partial Public Class FormMain
 		objCurrentRoute = Nothing
 	End Sub
 
-	Public Sub ContextMenuTreeViewRoutes_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+	Public Sub ContextMenuTreeViewRoutes_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemRouteAirportEdit.Click, MenuItemRouteAirportRemove.Click, MenuItemRouteAirportOpen.Click
 		Dim contextMenuItem As System.Windows.Forms.MenuItem = CType(sender, System.Windows.Forms.MenuItem)
 		Dim objCurrentRoute As Route = TreeViewRoutes.Tag
 		' Item 0 adds an airport when a section (String tag) is selected and edits it when an
@@ -404,11 +404,11 @@ Partial Public Class FormMain
 		End If
 	End Sub
 
-	Public Sub MenuItemChartFind_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+	Public Sub MenuItemChartFind_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemChartFind.Click
 		FindItem("Charts")
 	End Sub
 
-	Public Sub MenuItemAirportFind_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+	Public Sub MenuItemAirportFind_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemAirportFind.Click
 		FindItem("Airports")
 	End Sub
 

@@ -222,6 +222,9 @@ Partial Public Class FormMain
     Friend WithEvents PanelChartsCharts As System.Windows.Forms.Panel
     Friend WithEvents PanelDivider2 As System.Windows.Forms.Panel
     Friend WithEvents ContextMenuListViewAirportCharts As System.Windows.Forms.ContextMenu
+    Friend WithEvents MenuItemAirportChartOpen As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemAirportChartBookmark As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemAirportChartNote As System.Windows.Forms.MenuItem
     Friend WithEvents ListViewAirportChartsChartDescription As System.Windows.Forms.ColumnHeader
     Friend WithEvents ToolBarRoutes As System.Windows.Forms.ToolBar
     Friend WithEvents ToolBarButtonRouteNew As System.Windows.Forms.ToolBarButton
@@ -280,6 +283,14 @@ Partial Public Class FormMain
     Friend WithEvents ToolBarButtonFind As System.Windows.Forms.ToolBarButton
     Friend WithEvents ContextMenuToolbarRoutes As System.Windows.Forms.ContextMenu
     Friend WithEvents ContextMenuToolbarFind As System.Windows.Forms.ContextMenu
+    Friend WithEvents MenuItemRoutesCreate As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemRoutesOrganize As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemRoutesSeparator As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemAirportFind As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemChartFind As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemRouteAirportEdit As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemRouteAirportRemove As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemRouteAirportOpen As System.Windows.Forms.MenuItem
     Friend WithEvents ToolBarButtonGoToAirport As System.Windows.Forms.ToolBarButton
     Friend WithEvents TabControlDownloadItems As System.Windows.Forms.TabControl
     Friend WithEvents TabPageDownloadOtherDownloads As System.Windows.Forms.TabPage
