@@ -61,8 +61,8 @@ Partial Public Class FormMain
     ''' <summary>
     ''' These are VB Collections, so item indices start at 1, not 0.
     ''' </summary>
-    Dim cMenuChartBookmark As New Collection
-    Dim cMenuRoute As New Collection
+    Friend cMenuChartBookmark As New Collection
+    Friend cMenuRoute As New Collection
 #End Region
 
 #Region "Content-management"

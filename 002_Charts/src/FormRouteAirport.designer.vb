@@ -19,6 +19,7 @@ Partial Class FormRouteAirport
     Friend WithEvents ButtonCancel As System.Windows.Forms.Button
     Friend WithEvents GroupBoxDetails As System.Windows.Forms.GroupBox
     Friend WithEvents LabelDetails As System.Windows.Forms.Label
+    Friend WithEvents ButtonBrowse As System.Windows.Forms.Button
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -32,6 +33,7 @@ Partial Class FormRouteAirport
         Me.ButtonCancel = New System.Windows.Forms.Button
         Me.GroupBoxDetails = New System.Windows.Forms.GroupBox
         Me.LabelDetails = New System.Windows.Forms.Label
+        Me.ButtonBrowse = New System.Windows.Forms.Button
         Me.GroupBoxDetails.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -59,6 +61,15 @@ Partial Class FormRouteAirport
         Me.TextBoxICAOCode.Name = "TextBoxICAOCode"
         Me.TextBoxICAOCode.Size = New System.Drawing.Size(66, 20)
         Me.TextBoxICAOCode.TabIndex = 2
+        '
+        'ButtonBrowse
+        '
+        Me.ButtonBrowse.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.ButtonBrowse.Location = New System.Drawing.Point(160, 82)
+        Me.ButtonBrowse.Name = "ButtonBrowse"
+        Me.ButtonBrowse.Size = New System.Drawing.Size(48, 24)
+        Me.ButtonBrowse.TabIndex = 3
+        Me.ButtonBrowse.Text = "Browse"
         '
         'ButtonOK
         '
@@ -108,6 +119,7 @@ Partial Class FormRouteAirport
         Me.Controls.Add(Me.GroupBoxDetails)
         Me.Controls.Add(Me.ButtonCancel)
         Me.Controls.Add(Me.ButtonOK)
+        Me.Controls.Add(Me.ButtonBrowse)
         Me.Controls.Add(Me.TextBoxICAOCode)
         Me.Controls.Add(Me.LabelICAOCode)
         Me.Controls.Add(Me.LabelInstructions)

@@ -69,7 +69,7 @@ Partial Public Class FormRouteAirport
         Me.ButtonOK.Enabled = True
     End Sub
 
-    Private Sub ButtonBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonBrowse.Click
         Init.RouteAirportBrowse = New FormRouteAirportBrowse
         Init.RouteAirportBrowse.ShowDialog()
     End Sub

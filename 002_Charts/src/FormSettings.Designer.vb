@@ -52,6 +52,7 @@ Partial Class FormSettings
         Me.LabelSubscriptionInfo = New System.Windows.Forms.Label()
         Me.GroupBoxAccountStatus = New System.Windows.Forms.GroupBox()
         Me.ButtonSwitchAccount = New System.Windows.Forms.Button()
+        Me.LinkLabelWebAccountPage = New System.Windows.Forms.LinkLabel()
         Me.LabelMyAccountUserNameValue = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.GroupBoxConnectionSettings.SuspendLayout()
@@ -416,6 +417,7 @@ Partial Class FormSettings
         'GroupBoxAccountStatus
         '
         Me.GroupBoxAccountStatus.Controls.Add(Me.ButtonSwitchAccount)
+        Me.GroupBoxAccountStatus.Controls.Add(Me.LinkLabelWebAccountPage)
         Me.GroupBoxAccountStatus.Controls.Add(Me.LabelMyAccountUserNameValue)
         Me.GroupBoxAccountStatus.Location = New System.Drawing.Point(8, 69)
         Me.GroupBoxAccountStatus.Name = "GroupBoxAccountStatus"
@@ -432,6 +434,15 @@ Partial Class FormSettings
         Me.ButtonSwitchAccount.Size = New System.Drawing.Size(118, 23)
         Me.ButtonSwitchAccount.TabIndex = 23
         Me.ButtonSwitchAccount.Text = "Unregister Account"
+        '
+        'LinkLabelWebAccountPage
+        '
+        Me.LinkLabelWebAccountPage.Location = New System.Drawing.Point(140, 68)
+        Me.LinkLabelWebAccountPage.Name = "LinkLabelWebAccountPage"
+        Me.LinkLabelWebAccountPage.Size = New System.Drawing.Size(120, 16)
+        Me.LinkLabelWebAccountPage.TabIndex = 24
+        Me.LinkLabelWebAccountPage.TabStop = True
+        Me.LinkLabelWebAccountPage.Text = "My Account Page"
         '
         'LabelMyAccountUserNameValue
         '
@@ -523,4 +534,5 @@ Partial Class FormSettings
     Friend WithEvents LabelSubscriptionInfo As Label
     Friend WithEvents GroupBoxAccountProducts As GroupBox
     Friend WithEvents ButtonSwitchAccount As Button
+    Friend WithEvents LinkLabelWebAccountPage As System.Windows.Forms.LinkLabel
 End Class

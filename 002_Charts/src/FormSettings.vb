@@ -340,7 +340,7 @@ Public Class FormSettings
 
     End Sub
 
-    Private Sub LinkLabelWebAccountPage_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabelWebAccountPage_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelWebAccountPage.LinkClicked
 
         Try
             OpenLink(Init.Framework.strWebAccountLink, sender)
