@@ -1,0 +1,42 @@
+Imports System.Net
+Imports Charts
+
+''' <summary>
+''' ModSecurityHandler through its callers: the offline-start counter of the sync bookkeeping and
+''' the airport data export and import bound to the user name.
+''' </summary>
+Public Class SecurityTests
+
+    <Fact>
+    Public Sub OfflineStartIsCountedOnTheStoredCounter()
+        TestApp.Start()
+        Dim strMachine As String = Init.Framework.intUserID.ToString & ModApplicationHandler.GetComputerSpecificString()
+        ' As ServerSyncOther leaves them after a sync
+        ModDatabaseHandler.SetProductSetting("lastOnline", ModSecurityHandler.AES_Encrypt(Now.ToString("yyyy-MM-dd H:mm:ss"), strMachine & "LAST_ONLINE_KEY_PLACEHOLDER"))
+        ModDatabaseHandler.SetProductSetting("numOfflineStartsCr", ModSecurityHandler.AES_Encrypt("0", strMachine & "OFFLINE_STARTS_KEY_PLACEHOLDER"))
+
+        ModApplicationHandler.ServerRESTErrorHandler(Init.Framework, New WebException("No connection"))
+
+        Assert.Equal("1", ModSecurityHandler.AES_Decrypt(ModDatabaseHandler.GetProductSetting("numOfflineStartsCr"), strMachine & "OFFLINE_STARTS_KEY_PLACEHOLDER"))
+    End Sub
+
+    <Fact>
+    Public Sub AirportExportImportsAgainOnlyUnderTheSameUserName()
+        TestApp.Start()
+        Dim strAirportFile As String = Init.strDataPath & "apt\ekxp.apt"
+        File.WriteAllBytes(strAirportFile, {1, 2, 3})
+        Dim strExport As String = Path.GetTempFileName()
+        Init.Framework.strUserName = "pilot.one"
+        ModFileHandler.GenerateAirportExportFile(strExport)
+
+        Init.Framework.strUserName = "pilot.two"
+        ModFileHandler.ReadAirportImportFile2(strExport)
+        Assert.False(File.Exists(strAirportFile))
+
+        Init.Framework.strUserName = "pilot.one"
+        ModFileHandler.ReadAirportImportFile2(strExport)
+        Assert.Equal(New Byte() {1, 2, 3}, File.ReadAllBytes(strAirportFile))
+        Assert.True(File.Exists(Init.strAppPath & "db\app.data_REVISED"))
+    End Sub
+
+End Class

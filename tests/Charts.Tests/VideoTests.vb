@@ -1,0 +1,60 @@
+Imports Charts
+Imports ICSharpCode.SharpZipLib.Zip
+
+''' <summary>
+''' The Learning Center player through AccessVideo, the video toolbar's routines and the unload of
+''' a deleted video, with the player stand-in.
+''' </summary>
+Public Class VideoTests
+
+    ''' <summary>
+    ''' Installs a 90-second teaser (demo) video and opens it as a click in the video tree does.
+    ''' </summary>
+    Private Shared Function OpenVideo(ByVal strCode As String) As Video
+        TestApp.Start()
+        Dim objVideo As New Video(strCode, "Teaser " & strCode, "Teaser", 4, 90, 1, 1, "2020-01-01", "", "Author", "", "", 1, True, False)
+        ModDatabaseHandler.CreateVideo(objVideo)
+        Using objZip As New ZipOutputStream(File.Create(Init.strDataPath & "vid\" & strCode & ".vid"))
+            objZip.Password = SimpleHash.ComputeHash(strCode.ToLower, "SHA256", Text.Encoding.UTF8.GetBytes("SALT_PLACEHOLDER"))
+            objZip.PutNextEntry(New ZipEntry(strCode & ".wmv"))
+            objZip.Write({1, 2, 3, 4}, 0, 4)
+        End Using
+        ModApplicationHandler.AccessVideo(objVideo)
+        Return objVideo
+    End Function
+
+    <Fact>
+    Public Sub OpeningALocalVideoLoadsAndPlaysIt()
+        Dim objVideo As Video = OpenVideo("VIDPLAY")
+
+        Assert.Same(objVideo, Init.Framework.objCurrentlyLoadedVideo)
+        Assert.True(Init.Framework.VlcControl1.IsPlaying)
+        Assert.Equal({1, 2, 3, 4}, File.ReadAllBytes(Init.strDataPath & ModApplicationHandler.GetTemporaryVideoName(objVideo)))
+    End Sub
+
+    <Fact>
+    Public Sub StopResetsTheTimeLabel()
+        OpenVideo("VIDSTOP")
+        Init.Framework.VlcControl1.Time = TimeSpan.FromSeconds(65)
+        Assert.Equal("0:01:05", Init.Framework.LabelVideoControlTime.Text)
+
+        ModVideoHandler.StopVideo()
+
+        Assert.Equal("0:00:00", Init.Framework.LabelVideoControlTime.Text)
+        Assert.Equal(0, Init.Framework.TrackBarVideoTime.Value)
+    End Sub
+
+    <Fact>
+    Public Sub UnloadOnDeleteClearsTheLoadedVideoAndItsTemporaryFile()
+        Dim objVideo As Video = OpenVideo("VIDDEL")
+
+        ' What FormMain's delete does when the video is the loaded one
+        Init.Framework.objCurrentlyLoadedVideo = Nothing
+        ModVideoHandler.Unload()
+
+        Assert.Null(Init.Framework.VlcControl1.Media)
+        Assert.False(Init.Framework.ToolBarButtonVideoControlPlay.Enabled)
+        Assert.False(File.Exists(Init.strDataPath & ModApplicationHandler.GetTemporaryVideoName(objVideo)))
+    End Sub
+
+End Class
