@@ -29,6 +29,7 @@ Public Class HttpTests
         Assert.Equal("Downloading", objRow.Cells(3).Text)
         Assert.InRange(CInt(objRow.Cells(2).Data), 1, 100)
         Assert.Contains(" of ", objRow.Cells(4).Text)
+        ModDownloadHandler.DownloadQueueProcessRow = Nothing
     End Sub
 
     <Fact>
