@@ -165,9 +165,10 @@ Namespace DaltaRex
     End Class
 
     ''' <summary>
-    ''' Enums of the service description. They travel as their member names. Only the members this
-    ''' program sends or can name are listed: the client identifies itself as ChartsDesktop, and
-    ''' PaymentSource follows the ACCT_* account constants in Init.
+    ''' Enums of the service description; they travel as their member names. LoginSource names
+    ''' this client (its REST client identifier is charts-desktop), PaymentSource follows the
+    ''' ACCT_* account constants of Init, ProductCategory the program's three content types. No
+    ''' operation this program calls returns any of them, so the others hold one member.
     ''' </summary>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.34234"),  _
      System.SerializableAttribute(),  _
@@ -212,8 +213,6 @@ Namespace DaltaRex
     Public Enum PaymentStatus
         '''<remarks/>
         Unpaid
-        '''<remarks/>
-        Paid
     End Enum
 
     '''<remarks/>
