@@ -1125,15 +1125,14 @@ Module ModFileHandler
         ' Initialize the progress window
         GenericProgress = New FormGenericProgress
         GenericProgress.SetTitle("Export Airport Database")
-        ' The maximum counts only the apt and enc folders, while the loop below walks every
-        ' subfolder.
-        GenericProgress.SetProgressMaximum(Directory.GetFiles(strDataPath & "apt\").Length + Directory.GetFiles(strDataPath & "enc\").Length + 1)
+        ' The maximum counts the files of every subfolder, as the loop below walks them all.
+        GenericProgress.SetProgressMaximum(Directory.GetFiles(strDataPath, "*", SearchOption.AllDirectories).Length + 1)
         GenericProgress.Show()
 
         ' Loop over directories
         For Each sDirectory In Directory.GetDirectories(strDataPath)
             ' Get the current folder
-            arDirectories = sDirectory.Split("\"c)
+            arDirectories = sDirectory.Split("\"c, "/"c)
             sFolder = arDirectories(arDirectories.Length - 1)
 
             ' Loop over files in the folder
@@ -1142,7 +1141,7 @@ Module ModFileHandler
                 GenericProgress.UpdateProgress(intCount, "Exporting...")
 
                 ' Get the file name
-                arPathSplit = sFilePath.Split("\"c)
+                arPathSplit = sFilePath.Split("\"c, "/"c)
                 sEntryName = arPathSplit(arPathSplit.Length - 1)
 
                 ' Write the file to the output stream
@@ -1225,7 +1224,7 @@ Module ModFileHandler
             GenericProgress.UpdateProgress(intCount, "Exporting...")
 
             ' Get the file name
-            arPathSplit = sFilePath.Split("\"c)
+            arPathSplit = sFilePath.Split("\"c, "/"c)
             ' The item ID is the text before the first ".", e.g. "eham.apt" → "eham". A file name
             ' without "." makes Left receive −1 and throw, and this happens outside the Try.
             sEntryName = arPathSplit(arPathSplit.Length - 1)

@@ -29,7 +29,7 @@ Public Class VideoTests
 
         Assert.Same(objVideo, Init.Framework.objCurrentlyLoadedVideo)
         Assert.True(Init.Framework.VlcControl1.IsPlaying)
-        Assert.Equal({1, 2, 3, 4}, File.ReadAllBytes(Init.strDataPath & ModApplicationHandler.GetTemporaryVideoName(objVideo)))
+        Assert.Equal(New Byte() {1, 2, 3, 4}, File.ReadAllBytes(Init.strDataPath & ModApplicationHandler.GetTemporaryVideoName(objVideo)))
     End Sub
 
     <Fact>
