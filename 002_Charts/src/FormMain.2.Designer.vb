@@ -1109,6 +1109,7 @@ Partial Class FormMain
         '
         'MenuItem1
         '
+        Me.MenuItem1.Enabled = False
         Me.MenuExtenderMain.SetImageIndex(Me.MenuItem1, -1)
         Me.MenuItem1.Index = 0
         Me.MenuExtenderMain.SetTag(Me.MenuItem1, Nothing)
