@@ -59,7 +59,8 @@ Module ModSecurityHandler
     End Function
 
     ''' <summary>
-    ''' Decrypts a text made by AES_Encrypt under the same key.
+    ''' Decrypts a text made by AES_Encrypt under the same key. Any other text (an empty one, or
+    ''' one made under another key) throws.
     ''' </summary>
     Public Function AES_Decrypt(ByVal input As String, ByVal pass As String) As String
         Return Encoding.UTF8.GetString(AESTransform(Convert.FromBase64String(input), pass, False))
