@@ -1,0 +1,124 @@
+Imports System.Text
+Imports ICSharpCode.SharpZipLib.Zip
+
+''' <summary>
+''' Airport access, the demo gate, chart history and deleting local content, through the routines
+''' the tree, list and menu handlers of FormMain call. Each test installs its own airports (database
+''' rows and a password-protected .apt archive as ReadAirportChart reads it) without a subscription.
+''' </summary>
+Public Class ChartsTests
+
+    <Fact>
+    Public Sub DemoAirportOpensAndOthersNeedSubscriptionOrLegacyPurchase()
+        TestApp.Start()
+        Dim objDemo As Airport = InstallAirport("ENAT", "NO", "ENAT01dAOR01", "ENAT02aAOR01")
+        Dim objOther As Airport = InstallAirport("LOWW", "AT", "LOWW01dAOR01")
+
+        Assert.True(ModApplicationHandler.AccessAirport(objDemo))
+        Assert.Equal(2, Init.Framework.ListViewAirportCharts.Items.Count)
+        Assert.Same(objDemo, Init.Framework.objCurrentlyLoadedAirport)
+
+        Assert.False(ModApplicationHandler.AccessAirport(objOther))
+        Assert.Equal(0, Init.Framework.ListViewAirportCharts.Items.Count)
+        Assert.Equal(0, Init.Framework.GroupBoxAirportCharts.Controls.GetChildIndex(Init.Framework.PanelAirportMissing))
+        Assert.Equal("Subscription required", Init.Framework.LabelAirportMissingStatus.Text)
+        Assert.False(Init.Framework.ButtonMissingAirportDownload.Enabled)
+
+        ' An earlier purchase of this revision (download history from the server) unlocks it.
+        Dim objHistory As New DataSet
+        objHistory.Tables.Add("DownloadHistory")
+        objHistory.Tables(0).Columns.Add("downloadType")
+        objHistory.Tables(0).Columns.Add("externalID")
+        objHistory.Tables(0).Columns.Add("downloadVersion", GetType(Integer))
+        objHistory.Tables(0).Rows.Add("APT", "LOWW", 4)
+        Init.Framework.dsDownloadHistory = objHistory
+        Assert.False(ModApplicationHandler.AccessAirport(objOther))
+        objHistory.Tables(0).Rows.Add("APT", "LOWW", 5)
+        Assert.True(ModApplicationHandler.AccessAirport(objOther))
+        Init.Framework.dsDownloadHistory = Nothing
+    End Sub
+
+    <Fact>
+    Public Sub TwoChartsThenBackShowsTheFirstAndForwardMenuReturns()
+        TestApp.Start()
+        Dim objAirport As Airport = InstallAirport("KSAN", "US", "KSAN01dAOR01", "KSAN02aAOR01")
+        ModApplicationHandler.AccessAirport(objAirport)
+
+        ' First chart through the chart list's right-click menu (item 0 = Open), second directly.
+        ' The list keeps its selection only once it has a window.
+        Assert.NotEqual(IntPtr.Zero, Init.Framework.ListViewAirportCharts.Handle)
+        Init.Framework.ListViewAirportCharts.Items(0).Selected = True
+        Init.Framework.ContextMenuListViewAirportCharts.MenuItems(0).PerformClick()
+        Dim objFirst As AirportChart = Init.Framework.objCurrentlyLoadedAirportChart
+        Assert.Equal("KSAN01dAOR01", objFirst.ChartCode)
+        ModAirportChartHandler.OpenChart(Init.Framework.ListViewAirportCharts.Items(1).Tag)
+        Assert.Equal(1, Init.Framework.ContextMenuAirportChartHistoryBack.MenuItems.Count)
+        Assert.True(Init.Framework.ToolBarButtonAirportChartBack.Enabled)
+
+        ModAirportChartHandler.GoBack(0)
+        Assert.Same(objFirst, Init.Framework.objCurrentlyLoadedAirportChart)
+        Assert.True(Init.Framework.DocumentAirportChart.HasDocument)
+        Assert.False(Init.Framework.ToolBarButtonAirportChartBack.Enabled)
+        Assert.Equal(1, Init.Framework.ContextMenuAirportChartHistoryForward.MenuItems.Count)
+
+        Init.Framework.ContextMenuAirportChartHistoryForward.MenuItems(0).PerformClick()
+        Assert.Equal("KSAN02aAOR01", Init.Framework.objCurrentlyLoadedAirportChart.ChartCode)
+        Assert.Equal(0, Init.Framework.ContextMenuAirportChartHistoryForward.MenuItems.Count)
+    End Sub
+
+    <Fact>
+    Public Sub DeletingAnAirportRemovesItFromTreeAndDisk()
+        TestApp.Start()
+        Dim objAirport As Airport = InstallAirport("EDDF", "DE", "EDDF01dAOR01")
+        ModDatabaseHandler.PrintAirportListByCountry(0)
+        Dim objNode As TreeNode = Init.Framework.TreeViewCountries.Nodes.Find("EDDF", True)(0)
+
+        ' What "Delete from local database" does after its confirmation.
+        ModDatabaseHandler.DeleteAirport(objNode.Tag)
+        ModFileHandler.DeleteAirport(objNode.Tag)
+        ModApplicationHandler.UpdateTreeviewAfterDelete(Init.Framework, objNode.Tag)
+
+        Assert.Empty(Init.Framework.TreeViewCountries.Nodes.Find("EDDF", True))
+        Assert.DoesNotContain(Init.Framework.TreeViewCountries.Nodes.Cast(Of TreeNode), Function(n) n.Text.EndsWith("(DE)"))
+        Assert.False(File.Exists(Init.strDataPath.Replace("\", "/") & "apt/eddf.apt"))
+        Assert.Null(ModDatabaseHandler.GetAirportByICAOCode("EDDF"))
+    End Sub
+
+    ''' <summary>
+    ''' Writes the airport, its country and charts to the database and a one-page PDF per chart into
+    ''' data\apt\&lt;icao&gt;.apt, encrypted with the key ReadAirportChart tries first.
+    ''' </summary>
+    Private Shared Function InstallAirport(ByVal strICAO As String, ByVal strCountry As String, ByVal ParamArray arCharts() As String) As Airport
+        Dim objCountry As New Country(strCountry, "Country " & strCountry)
+        Dim objAirport As New Airport(strICAO, "", "City " & strICAO, "Airport " & strICAO, objCountry, 5, 5, "", True)
+        ModDatabaseHandler.CreateCountry(objCountry)
+        ModDatabaseHandler.CreateAirport(objAirport)
+
+        Dim strFolder As String = Init.strDataPath.Replace("\", "/") & "apt/"
+        Directory.CreateDirectory(strFolder)
+        Using objZip As New ZipOutputStream(File.Create(strFolder & strICAO.ToLower & ".apt"))
+            objZip.Password = SimpleHash.ComputeHash(strICAO.ToLower, "SHA256", Encoding.UTF8.GetBytes("SALT_PLACEHOLDER"))
+            For Each strChart As String In arCharts
+                ModDatabaseHandler.CreateChart(strICAO, New AirportChart(strChart, 1, "Chart " & strChart, objAirport))
+                Dim bytPdf() As Byte = OnePagePdf()
+                objZip.PutNextEntry(New ZipEntry(strChart & ".pdf"))
+                objZip.Write(bytPdf, 0, bytPdf.Length)
+            Next
+        End Using
+        Return objAirport
+    End Function
+
+    Private Shared Function OnePagePdf() As Byte()
+        Dim arObjects() As String = {"<< /Type /Catalog /Pages 2 0 R >>", "<< /Type /Pages /Kids [3 0 R] /Count 1 >>", "<< /Type /Page /Parent 2 0 R /MediaBox [0 0 420 595] >>"}
+        Dim objPdf As New StringBuilder("%PDF-1.4" & vbLf)
+        Dim strXref As String = "xref" & vbLf & "0 4" & vbLf & "0000000000 65535 f " & vbLf
+        For intObject As Integer = 0 To 2
+            strXref &= objPdf.Length.ToString("0000000000") & " 00000 n " & vbLf
+            objPdf.Append((intObject + 1) & " 0 obj" & vbLf & arObjects(intObject) & vbLf & "endobj" & vbLf)
+        Next
+        Dim intXref As Integer = objPdf.Length
+        objPdf.Append(strXref & "trailer" & vbLf & "<< /Size 4 /Root 1 0 R >>" & vbLf & "startxref" & vbLf & intXref & vbLf & "%%EOF")
+        Return Encoding.ASCII.GetBytes(objPdf.ToString)
+    End Function
+
+End Class
