@@ -215,14 +215,11 @@ Namespace Vlc.DotNet.Forms
         ''' <summary>
         ''' The playback position as a fraction of the duration (0 when the duration is unknown).
         ''' </summary>
-        Public Property Position As Single
+        Private ReadOnly Property Position As Single
             Get
                 If Duration = TimeSpan.Zero Then Return 0
                 Return CSng(tsTime.TotalMilliseconds / Duration.TotalMilliseconds)
             End Get
-            Set(ByVal value As Single)
-                Time = TimeSpan.FromMilliseconds(Duration.TotalMilliseconds * value)
-            End Set
         End Property
 
         ''' <summary>
