@@ -53,6 +53,7 @@ Namespace TallComponents.Interaction.WinForms.Controls
 
         Private mobjDocument As PDF.Document
         Protected mdblZoomFactor As Double = 1
+        Protected meZoomMode As ZoomMode = ZoomMode.Single
         Protected mdblVisibleLeft As Double
         Protected mdblVisibleTop As Double
 
@@ -90,11 +91,15 @@ Namespace TallComponents.Interaction.WinForms.Controls
             Invalidate()
         End Sub
 
+        ''' <summary>
+        ''' Setting a zoom ends a fit mode.
+        ''' </summary>
         Public Property ZoomFactor As Double
             Get
                 Return mdblZoomFactor
             End Get
             Set(ByVal value As Double)
+                meZoomMode = ZoomMode.Single
                 mdblZoomFactor = Math.Max(MinZoom, Math.Min(MaxZoom, value))
                 OnViewChanged()
             End Set
@@ -130,7 +135,6 @@ Namespace TallComponents.Interaction.WinForms.Controls
     Public Class StandardPagesViewer
         Inherits ViewerBase
 
-        Private meZoomMode As ZoomMode = ZoomMode.Single
         Private mintCurrentPageIndex As Integer = -1
         Private mptMouseDown As Point
         Private mblMouseDown As Boolean
