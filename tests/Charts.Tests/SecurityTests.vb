@@ -10,14 +10,22 @@ Public Class SecurityTests
     <Fact>
     Public Sub OfflineStartIsCountedOnTheStoredCounter()
         TestApp.Start()
-        Dim strMachine As String = Init.Framework.intUserID.ToString & ModApplicationHandler.GetComputerSpecificString()
-        ' As ServerSyncOther leaves them after a sync
+        ' Registered as a login leaves it, and synced as ServerSyncOther leaves it
+        Init.Framework.intUserID = 7
+        Dim strMachine As String = "7" & ModLicensingHandler.GetComputerSpecificString()
+        ModDatabaseHandler.SetProductSetting("accessToken", "token")
+        ModDatabaseHandler.SetProductSetting("userID", 7)
+        ModDatabaseHandler.SetProductSetting("machineIdent", ModLicensingHandler.GetComputerSpecificString())
         ModDatabaseHandler.SetProductSetting("lastOnline", ModSecurityHandler.AES_Encrypt(Now.ToString("yyyy-MM-dd H:mm:ss"), strMachine & "LAST_ONLINE_KEY_PLACEHOLDER"))
         ModDatabaseHandler.SetProductSetting("numOfflineStartsCr", ModSecurityHandler.AES_Encrypt("0", strMachine & "OFFLINE_STARTS_KEY_PLACEHOLDER"))
+        Try
+            ModApplicationHandler.ServerRESTErrorHandler(Init.Framework, New WebException("No connection"))
 
-        ModApplicationHandler.ServerRESTErrorHandler(Init.Framework, New WebException("No connection"))
-
-        Assert.Equal("1", ModSecurityHandler.AES_Decrypt(ModDatabaseHandler.GetProductSetting("numOfflineStartsCr"), strMachine & "OFFLINE_STARTS_KEY_PLACEHOLDER"))
+            Assert.Equal("1", ModSecurityHandler.AES_Decrypt(ModDatabaseHandler.GetProductSetting("numOfflineStartsCr"), strMachine & "OFFLINE_STARTS_KEY_PLACEHOLDER"))
+            Assert.Equal("Offline", Init.Framework.StatusBarMainPanelItemInfo4.Text)
+        Finally
+            ModLicensingHandler.Unregister()
+        End Try
     End Sub
 
     <Fact>
