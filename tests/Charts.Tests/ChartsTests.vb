@@ -84,6 +84,23 @@ Public Class ChartsTests
         Assert.Null(ModDatabaseHandler.GetAirportByICAOCode("EDDF"))
     End Sub
 
+    <Fact>
+    Public Sub DownloadFromTheTreeQueuesOnlyWhatTheDemoAllows()
+        TestApp.Start()
+        For Each strICAO As String In {"ZJSY", "RJTT"}
+            ModDatabaseHandler.CreateAirportOnlineIndexItem(New AirportIndexItem(strICAO, "XX", "Country XX", "", "City", "Airport", 3, 0, strICAO & ".zip", "http://127.0.0.1:9/" & strICAO & ".zip", "", 1, 2, 3, 1, 0, 0, 0, 0, ""))
+        Next
+        ' With the queue already running, DownloadSubscription only queues.
+        Init.Framework.doPerformDownloads = True
+        ModApplicationHandler.DownloadSubscription(New Airport("ZJSY", "", "City", "Airport", Nothing, 3, 3, "", False))
+        ModApplicationHandler.DownloadSubscription(New Airport("RJTT", "", "City", "Airport", Nothing, 3, 3, "", False))
+        Init.Framework.doPerformDownloads = False
+
+        Assert.True(ModDatabaseHandler.DownloadQueueItemExists("APT", "ZJSY"))
+        Assert.False(ModDatabaseHandler.DownloadQueueItemExists("APT", "RJTT"))
+        ModDatabaseHandler.DeleteDownloadItem(ModDatabaseHandler.GetNextUnprocessedDownloadItem("APT"))
+    End Sub
+
     ''' <summary>
     ''' Writes the airport, its country and charts to the database and a one-page PDF per chart into
     ''' data\apt\&lt;icao&gt;.apt, encrypted with the key ReadAirportChart tries first.
