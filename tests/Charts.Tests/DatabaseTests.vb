@@ -30,8 +30,8 @@ Public Class DatabaseTests
         TestApp.Start()
         InstallAirport("EGLL", "Heathrow") : InstallAirport("EGKK", "Gatwick") : InstallAirport("EGSS", "Stansted")
         Dim objFolder As New RouteFolder(0, 0, "Routes", Now)
-        Dim objFirst As Route = SaveRoute(New Route(0, "South", objFolder, GetAirportByICAOCode("EGLL"), GetAirportByICAOCode("EGKK"), {GetAirportByICAOCode("EGSS")}, Now))
-        Dim objSecond As Route = SaveRoute(New Route(0, "North", objFolder, GetAirportByICAOCode("EGKK"), GetAirportByICAOCode("EGSS"), {GetAirportByICAOCode("EGLL")}, Now))
+        Dim objFirst As Route = ModDatabaseHandler.SaveRoute(New Route(0, "South", objFolder, GetAirportByICAOCode("EGLL"), GetAirportByICAOCode("EGKK"), {GetAirportByICAOCode("EGSS")}, Now))
+        Dim objSecond As Route = ModDatabaseHandler.SaveRoute(New Route(0, "North", objFolder, GetAirportByICAOCode("EGKK"), GetAirportByICAOCode("EGSS"), {GetAirportByICAOCode("EGLL")}, Now))
 
         Dim objRoot As New TreeNode("Routes") With {.Tag = objFolder}
         PrintRoutesForRouteOpen(objRoot)
