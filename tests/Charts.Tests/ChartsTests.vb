@@ -11,7 +11,7 @@ Public Class ChartsTests
     <Fact>
     Public Sub DemoAirportOpensAndOthersNeedSubscriptionOrLegacyPurchase()
         TestApp.Start()
-        Dim objDemo As Airport = InstallAirport("ENAT", "NO", "ENAT01dAOR01", "ENAT02aAOR01")
+        Dim objDemo As Airport = InstallAirport("ZJSY", "CN", "ZJSY01dAOR01", "ZJSY02aAOR01")
         Dim objOther As Airport = InstallAirport("LOWW", "AT", "LOWW01dAOR01")
 
         Assert.True(ModApplicationHandler.AccessAirport(objDemo))
@@ -41,8 +41,8 @@ Public Class ChartsTests
     <Fact>
     Public Sub TwoChartsThenBackShowsTheFirstAndForwardMenuReturns()
         TestApp.Start()
-        Dim objAirport As Airport = InstallAirport("KSAN", "US", "KSAN01dAOR01", "KSAN02aAOR01")
-        ModApplicationHandler.AccessAirport(objAirport)
+        Dim objAirport As Airport = InstallAirport("LIRF", "IT", "LIRF01dAOR01", "LIRF02aAOR01")
+        ModDatabaseHandler.PrintChartsByAirport(objAirport)
 
         ' First chart through the chart list's right-click menu (item 0 = Open), second directly.
         ' The list keeps its selection only once it has a window.
@@ -50,7 +50,8 @@ Public Class ChartsTests
         Init.Framework.ListViewAirportCharts.Items(0).Selected = True
         Init.Framework.ContextMenuListViewAirportCharts.MenuItems(0).PerformClick()
         Dim objFirst As AirportChart = Init.Framework.objCurrentlyLoadedAirportChart
-        Assert.Equal("KSAN01dAOR01", objFirst.ChartCode)
+        Assert.Equal("LIRF01dAOR01", objFirst.ChartCode)
+        ModApplicationHandler.ClearAirportChartHistoryBack()
         ModAirportChartHandler.OpenChart(Init.Framework.ListViewAirportCharts.Items(1).Tag)
         Assert.Equal(1, Init.Framework.ContextMenuAirportChartHistoryBack.MenuItems.Count)
         Assert.True(Init.Framework.ToolBarButtonAirportChartBack.Enabled)
@@ -62,7 +63,7 @@ Public Class ChartsTests
         Assert.Equal(1, Init.Framework.ContextMenuAirportChartHistoryForward.MenuItems.Count)
 
         Init.Framework.ContextMenuAirportChartHistoryForward.MenuItems(0).PerformClick()
-        Assert.Equal("KSAN02aAOR01", Init.Framework.objCurrentlyLoadedAirportChart.ChartCode)
+        Assert.Equal("LIRF02aAOR01", Init.Framework.objCurrentlyLoadedAirportChart.ChartCode)
         Assert.Equal(0, Init.Framework.ContextMenuAirportChartHistoryForward.MenuItems.Count)
     End Sub
 
@@ -87,16 +88,19 @@ Public Class ChartsTests
     <Fact>
     Public Sub DownloadFromTheTreeQueuesOnlyWhatTheDemoAllows()
         TestApp.Start()
-        For Each strICAO As String In {"ZJSY", "RJTT"}
+        ' An empty queue and index, so nothing earlier keeps an airport from being queued.
+        ModDatabaseHandler.BulkDeleteDownloadItems(1000)
+        ModDatabaseHandler.DeleteAirportOnlineIndex()
+        For Each strICAO As String In {"ENAT", "RJTT"}
             ModDatabaseHandler.CreateAirportOnlineIndexItem(New AirportIndexItem(strICAO, "XX", "Country XX", "", "City", "Airport", 3, 0, strICAO & ".zip", "http://127.0.0.1:9/" & strICAO & ".zip", "", 1, 2, 3, 1, 0, 0, 0, 0, ""))
         Next
         ' With the queue already running, DownloadSubscription only queues.
         Init.Framework.doPerformDownloads = True
-        ModApplicationHandler.DownloadSubscription(New Airport("ZJSY", "", "City", "Airport", Nothing, 3, 3, "", False))
+        ModApplicationHandler.DownloadSubscription(New Airport("ENAT", "", "City", "Airport", Nothing, 3, 3, "", False))
         ModApplicationHandler.DownloadSubscription(New Airport("RJTT", "", "City", "Airport", Nothing, 3, 3, "", False))
         Init.Framework.doPerformDownloads = False
 
-        Assert.True(ModDatabaseHandler.DownloadQueueItemExists("APT", "ZJSY"))
+        Assert.True(ModDatabaseHandler.DownloadQueueItemExists("APT", "ENAT"))
         Assert.False(ModDatabaseHandler.DownloadQueueItemExists("APT", "RJTT"))
         ModDatabaseHandler.DeleteDownloadItem(ModDatabaseHandler.GetNextUnprocessedDownloadItem("APT"))
     End Sub
@@ -108,7 +112,7 @@ Public Class ChartsTests
     Private Shared Function InstallAirport(ByVal strICAO As String, ByVal strCountry As String, ByVal ParamArray arCharts() As String) As Airport
         Dim objCountry As New Country(strCountry, "Country " & strCountry)
         Dim objAirport As New Airport(strICAO, "", "City " & strICAO, "Airport " & strICAO, objCountry, 5, 5, "", True)
-        ModDatabaseHandler.CreateCountry(objCountry)
+        If Not ModDatabaseHandler.CountryExists(strCountry) Then ModDatabaseHandler.CreateCountry(objCountry)
         ModDatabaseHandler.CreateAirport(objAirport)
 
         Dim strFolder As String = Init.strDataPath.Replace("\", "/") & "apt/"
