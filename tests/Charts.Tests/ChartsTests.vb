@@ -105,6 +105,24 @@ Public Class ChartsTests
         ModDatabaseHandler.DeleteDownloadItem(ModDatabaseHandler.GetNextUnprocessedDownloadItem("APT"))
     End Sub
 
+    <Fact>
+    Public Sub PrintingTheLogWithoutAPrinterSaysSoAndReturns()
+        TestApp.Start()
+        Dim lstTitles As New List(Of String)
+        ' Closes each message box and keeps its title.
+        Using New Threading.Timer(Sub()
+                                      For Each objForm As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                          If objForm.GetType.Name = "MessageBoxForm" AndAlso objForm.IsHandleCreated AndAlso Not lstTitles.Contains(objForm.Text) Then
+                                              lstTitles.Add(objForm.Text)
+                                              objForm.BeginInvoke(New MethodInvoker(AddressOf objForm.Close))
+                                          End If
+                                      Next
+                                  End Sub, Nothing, 100, 100)
+            ModDownloadHandler.PrintDownloadLog()
+        End Using
+        Assert.Contains(lstTitles, Function(t) t.EndsWith("Printing Error"))
+    End Sub
+
     ''' <summary>
     ''' Writes the airport, its country and charts to the database and a one-page PDF per chart into
     ''' data\apt\&lt;icao&gt;.apt, encrypted with the key ReadAirportChart tries first.
