@@ -55,6 +55,8 @@ namespace AxEvlaLio
             ocx.Abort();
         }
 
+        // The component exists from the constructor on, so nothing waits for the end of the
+        // designer's initialisation.
         public void BeginInit()
         {
         }
