@@ -677,17 +677,23 @@ Partial Class FormMain
         '
         'MenuItemAirportChartOpen
         '
+        Me.MenuExtenderMain.SetImageIndex(Me.MenuItemAirportChartOpen, -1)
         Me.MenuItemAirportChartOpen.Index = 0
+        Me.MenuExtenderMain.SetTag(Me.MenuItemAirportChartOpen, Nothing)
         Me.MenuItemAirportChartOpen.Text = "Open"
         '
         'MenuItemAirportChartBookmark
         '
+        Me.MenuExtenderMain.SetImageIndex(Me.MenuItemAirportChartBookmark, -1)
         Me.MenuItemAirportChartBookmark.Index = 1
+        Me.MenuExtenderMain.SetTag(Me.MenuItemAirportChartBookmark, Nothing)
         Me.MenuItemAirportChartBookmark.Text = "Add Bookmark..."
         '
         'MenuItemAirportChartNote
         '
+        Me.MenuExtenderMain.SetImageIndex(Me.MenuItemAirportChartNote, -1)
         Me.MenuItemAirportChartNote.Index = 2
+        Me.MenuExtenderMain.SetTag(Me.MenuItemAirportChartNote, Nothing)
         Me.MenuItemAirportChartNote.Text = "Add Note..."
         '
         'ToolStrip1
