@@ -109,18 +109,32 @@ Public Class ChartsTests
     Public Sub PrintingTheLogWithoutAPrinterSaysSoAndReturns()
         TestApp.Start()
         Dim lstTitles As New List(Of String)
-        ' Closes each message box and keeps its title.
-        Using New Threading.Timer(Sub()
-                                      For Each objForm As Form In Application.OpenForms.Cast(Of Form).ToArray
-                                          If objForm.GetType.Name = "MessageBoxForm" AndAlso objForm.IsHandleCreated AndAlso Not lstTitles.Contains(objForm.Text) Then
-                                              lstTitles.Add(objForm.Text)
-                                              objForm.BeginInvoke(New MethodInvoker(AddressOf objForm.Close))
-                                          End If
-                                      Next
-                                  End Sub, Nothing, 100, 100)
+        Using CloseDialogs(lstTitles)
             ModDownloadHandler.PrintDownloadLog()
         End Using
         Assert.Contains(lstTitles, Function(t) t.EndsWith("Printing Error"))
+    End Sub
+
+    <Fact>
+    Public Sub DemoEnrouteChartOpensAndAnotherShowsTheSubscriptionOffer()
+        TestApp.Start()
+        Dim objDemo As New EnrouteChart("AU01H-S", "Australia", "AU 01H-S", 1, 1, True)
+        Dim objOther As New EnrouteChart("EU01H", "Europe", "EU 01H", 1, 1, True)
+        For Each objChart As EnrouteChart In {objDemo, objOther}
+            If Not ModDatabaseHandler.EnrouteChartExists(objChart.ChartCode) Then ModDatabaseHandler.CreateEnrouteChart(objChart)
+            WriteArchive("enc/" & objChart.ChartCode & ".enc", objChart.ChartCode, objChart.ChartCode)
+        Next
+
+        Dim lstTitles As New List(Of String)
+        Using CloseDialogs(lstTitles)
+            ModApplicationHandler.AccessEnrouteChart(objOther)
+        End Using
+        Assert.Single(lstTitles)
+        Assert.NotSame(objOther, Init.Framework.objCurrentlyLoadedEnrouteChart)
+
+        ModApplicationHandler.AccessEnrouteChart(objDemo)
+        Assert.Same(objDemo, Init.Framework.objCurrentlyLoadedEnrouteChart)
+        Assert.True(Init.Framework.DocumentEnrouteChart.HasDocument)
     End Sub
 
     ''' <summary>
@@ -133,18 +147,40 @@ Public Class ChartsTests
         If Not ModDatabaseHandler.CountryExists(strCountry) Then ModDatabaseHandler.CreateCountry(objCountry)
         ModDatabaseHandler.CreateAirport(objAirport)
 
-        Dim strFolder As String = Init.strDataPath.Replace("\", "/") & "apt/"
-        Directory.CreateDirectory(strFolder)
-        Using objZip As New ZipOutputStream(File.Create(strFolder & strICAO.ToLower & ".apt"))
-            objZip.Password = SimpleHash.ComputeHash(strICAO.ToLower, "SHA256", Encoding.UTF8.GetBytes("SALT_PLACEHOLDER"))
+        For Each strChart As String In arCharts
+            ModDatabaseHandler.CreateChart(strICAO, New AirportChart(strChart, 1, "Chart " & strChart, objAirport))
+        Next
+        WriteArchive("apt/" & strICAO.ToLower & ".apt", strICAO, arCharts)
+        Return objAirport
+    End Function
+
+    ''' <summary>
+    ''' A data archive under data\ as the Read*Chart routines open it: one one-page PDF per chart,
+    ''' encrypted with the key made from the lower-case airport or chart code.
+    ''' </summary>
+    Private Shared Sub WriteArchive(ByVal strFile As String, ByVal strKeyCode As String, ByVal ParamArray arCharts() As String)
+        Dim strPath As String = Init.strDataPath.Replace("\", "/") & strFile
+        Directory.CreateDirectory(Path.GetDirectoryName(strPath))
+        Using objZip As New ZipOutputStream(File.Create(strPath))
+            objZip.Password = SimpleHash.ComputeHash(strKeyCode.ToLower, "SHA256", Encoding.UTF8.GetBytes("SALT_PLACEHOLDER"))
             For Each strChart As String In arCharts
-                ModDatabaseHandler.CreateChart(strICAO, New AirportChart(strChart, 1, "Chart " & strChart, objAirport))
                 Dim bytPdf() As Byte = OnePagePdf()
                 objZip.PutNextEntry(New ZipEntry(strChart & ".pdf"))
                 objZip.Write(bytPdf, 0, bytPdf.Length)
             Next
         End Using
-        Return objAirport
+    End Sub
+
+    ''' <summary>While alive, closes each message box and subscription offer and keeps its title.</summary>
+    Private Shared Function CloseDialogs(ByVal lstTitles As List(Of String)) As IDisposable
+        Return New Threading.Timer(Sub()
+                                       For Each objForm As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                           If (objForm.GetType.Name = "MessageBoxForm" Or TypeOf objForm Is FormInfoSubscription) AndAlso objForm.IsHandleCreated AndAlso Not lstTitles.Contains(objForm.Text) Then
+                                               lstTitles.Add(objForm.Text)
+                                               objForm.BeginInvoke(New MethodInvoker(AddressOf objForm.Close))
+                                           End If
+                                       Next
+                                   End Sub, Nothing, 100, 100)
     End Function
 
     Private Shared Function OnePagePdf() As Byte()
