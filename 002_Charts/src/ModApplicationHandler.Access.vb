@@ -112,7 +112,8 @@ Partial Module ModApplicationHandler
 
     ''' <summary>
     ''' Opens a video: an installed one is unpacked through ReadVideo, a streaming one plays from its
-    ''' online index address. The details panel is filled and playback starts.
+    ''' online index address (like the video list, which locks every item that is not installed
+    ''' when there is no subscription). The details panel is filled and playback starts.
     ''' </summary>
     Public Sub AccessVideo(ByVal objVideo As Object)
         Dim strSource As String = ""
@@ -123,7 +124,7 @@ Partial Module ModApplicationHandler
             Exit Sub
         End If
 
-        If Not objVideo.Local And Not objVideo.IsStreaming Then
+        If Not objVideo.Local And Not (objVideo.IsStreaming And Framework.blSubscription) Then
             DisplayUserDialog(objVideo.Name & " is not installed on this computer." & vbCrLf & vbCrLf & "Right-click the video and choose ""Download latest version"" to download it.", MsgBoxStyle.Information, "Open Video", False, Nothing, False)
             Exit Sub
         End If
