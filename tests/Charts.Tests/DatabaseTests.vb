@@ -12,9 +12,9 @@ Public Class DatabaseTests
     ''' Installs an airport with one chart the way ReadAirportXML does.
     ''' </summary>
     Private Shared Function InstallAirport(ByVal strICAOCode As String, ByVal strAirportName As String) As AirportChart
-        Dim objCountry As New Country("GB", "United Kingdom")
-        If Not CountryExists("GB") Then CreateCountry(objCountry)
-        Dim objAirport As New Airport(strICAOCode, "", "London", strAirportName, objCountry, 5, 5, "")
+        Dim objCountry As New Country("IS", "Iceland")
+        If Not CountryExists("IS") Then CreateCountry(objCountry)
+        Dim objAirport As New Airport(strICAOCode, "", "Reykjavik", strAirportName, objCountry, 5, 5, "")
         CreateAirport(objAirport)
         Dim objChart As New AirportChart(strICAOCode & "01APDC", 1000, "[10-9] AIRPORT", objAirport)
         CreateChart(strICAOCode, objChart)
@@ -28,24 +28,24 @@ Public Class DatabaseTests
     <Fact>
     Public Sub RoutesSavedOneAfterTheOtherAreReadBackWithTheirAirports()
         TestApp.Start()
-        InstallAirport("EGLL", "Heathrow") : InstallAirport("EGKK", "Gatwick") : InstallAirport("EGSS", "Stansted")
+        InstallAirport("BIKF", "Keflavik") : InstallAirport("BIRK", "City") : InstallAirport("BIEG", "Egilsstadir")
         Dim objFolder As New RouteFolder(0, 0, "Routes", Now)
-        Dim objFirst As Route = ModDatabaseHandler.SaveRoute(New Route(0, "South", objFolder, GetAirportByICAOCode("EGLL"), GetAirportByICAOCode("EGKK"), {GetAirportByICAOCode("EGSS")}, Now))
-        Dim objSecond As Route = ModDatabaseHandler.SaveRoute(New Route(0, "North", objFolder, GetAirportByICAOCode("EGKK"), GetAirportByICAOCode("EGSS"), {GetAirportByICAOCode("EGLL")}, Now))
+        Dim objFirst As Route = ModDatabaseHandler.SaveRoute(New Route(0, "BI south", objFolder, GetAirportByICAOCode("BIKF"), GetAirportByICAOCode("BIRK"), {GetAirportByICAOCode("BIEG")}, Now))
+        Dim objSecond As Route = ModDatabaseHandler.SaveRoute(New Route(0, "BI north", objFolder, GetAirportByICAOCode("BIRK"), GetAirportByICAOCode("BIEG"), {GetAirportByICAOCode("BIKF")}, Now))
 
         Dim objRoot As New TreeNode("Routes") With {.Tag = objFolder}
         PrintRoutesForRouteOpen(objRoot)
 
-        Dim objSouth As Route = Child(objRoot, "South").Tag
-        Dim objNorth As Route = Child(objRoot, "North").Tag
-        Assert.Equal({objFirst.RouteID, "EGLL", "EGKK", "EGSS"}, {objSouth.RouteID, objSouth.Departure.ICAOCode, objSouth.Destination.ICAOCode, objSouth.Alternates.Single.ICAOCode})
-        Assert.Equal({objSecond.RouteID, "EGKK", "EGSS", "EGLL"}, {objNorth.RouteID, objNorth.Departure.ICAOCode, objNorth.Destination.ICAOCode, objNorth.Alternates.Single.ICAOCode})
+        Dim objSouth As Route = Child(objRoot, "BI south").Tag
+        Dim objNorth As Route = Child(objRoot, "BI north").Tag
+        Assert.Equal({objFirst.RouteID, "BIKF", "BIRK", "BIEG"}, {objSouth.RouteID, objSouth.Departure.ICAOCode, objSouth.Destination.ICAOCode, objSouth.Alternates.Single.ICAOCode})
+        Assert.Equal({objSecond.RouteID, "BIRK", "BIEG", "BIKF"}, {objNorth.RouteID, objNorth.Departure.ICAOCode, objNorth.Destination.ICAOCode, objNorth.Alternates.Single.ICAOCode})
     End Sub
 
     <Fact>
     Public Sub BookmarkFolderHoldsItsBookmark()
         TestApp.Start()
-        Dim objChart As AirportChart = InstallAirport("EGLC", "City")
+        Dim objChart As AirportChart = InstallAirport("BIIS", "Isafjordur")
         Init.BookmarksOrganize = New FormChartBookmarksOrganize
         CreateBookmarkFolder("Thames", 0)
         Dim objRoot As New TreeNode
@@ -56,7 +56,7 @@ Public Class DatabaseTests
         PrintBookmarkFoldersForBookmarksOrganize(0, objRoot)
 
         Dim objBookmark As AirportChartBookmark = Child(Child(objRoot, "Thames"), "City approach").Tag
-        Assert.Equal("EGLC01APDC", objBookmark.Chart.ChartCode)
+        Assert.Equal("BIIS01APDC", objBookmark.Chart.ChartCode)
     End Sub
 
     <Fact>
@@ -74,27 +74,25 @@ Public Class DatabaseTests
     <Fact>
     Public Sub AirportListShowsAnAirportKnownOnlyFromTheOnlineIndex()
         TestApp.Start()
-        InstallAirport("EGGW", "Luton")
-        CreateAirportOnlineIndexItem(New AirportIndexItem With {.ICAOCode = "LFPG", .CountryCode = "FR", .CountryName = "France", .IATACode = "CDG", .CityName = "Paris", .AirportName = "Charles de Gaulle", .BatchNumber = 7, .Longitude = 2.55D, .Latitude = 49.01D})
+        InstallAirport("BIVM", "Vestmannaeyjar")
+        CreateAirportOnlineIndexItem(New AirportIndexItem With {.ICAOCode = "BIAR", .CountryCode = "IS", .CountryName = "Iceland", .IATACode = "AEY", .CityName = "Akureyri", .AirportName = "Akureyri", .BatchNumber = 7, .Longitude = -18.07D, .Latitude = 65.66D})
 
         PrintAirportListByCountry(0)
 
-        Dim objAirport As Airport = Init.Framework.TreeViewCountries.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "France (FR)").Nodes(0).Tag
-        Assert.Equal("LFPG", objAirport.ICAOCode)
-        Assert.False(objAirport.Local)
-        Assert.Contains(Init.Framework.TreeViewCountries.Nodes.Cast(Of TreeNode), Function(n) n.Text = "United Kingdom (GB)" AndAlso n.Nodes.ContainsKey("EGGW"))
+        Dim objIceland As TreeNode = Init.Framework.TreeViewCountries.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Iceland (IS)")
+        Assert.Equal({False, True}, {CType(objIceland.Nodes("BIAR").Tag, Airport).Local, CType(objIceland.Nodes("BIVM").Tag, Airport).Local})
     End Sub
 
     <Fact>
     Public Sub FindTakesTheUnderscoreLiterally()
         TestApp.Start()
-        InstallAirport("EGHA", "North_Field")
-        InstallAirport("EGHB", "NorthXField")
+        InstallAirport("BIHN", "North_Field")
+        InstallAirport("BIHU", "NorthXField")
         Init.Find = New FormFind("Airport")
 
         PrintAirportsForAirportsFind("h_f", "")
 
-        Assert.Equal({"EGHA"}, Init.Find.ListViewAirports.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        Assert.Equal({"BIHN"}, Init.Find.ListViewAirports.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
     End Sub
 
     <Fact>
