@@ -163,8 +163,6 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Friend Class OleDbParameter
-        Public Property ParameterName As String
-        Public Property OleDbType As OleDbType
         Public Property Value As Object
     End Class
 
@@ -185,13 +183,16 @@ Namespace Global.System.Data.OleDb
         End Property
 
         Public Function AddWithValue(ByVal strName As String, ByVal objValue As Object) As OleDbParameter
-            Dim objParameter As New OleDbParameter With {.ParameterName = strName, .Value = objValue}
+            Dim objParameter As New OleDbParameter With {.Value = objValue}
             lstParameters.Add(objParameter)
             Return objParameter
         End Function
 
+        ''' <summary>
+        ''' The value set afterwards decides how the parameter is bound (a Guid as its text).
+        ''' </summary>
         Public Function Add(ByVal strName As String, ByVal intType As OleDbType) As OleDbParameter
-            Dim objParameter As New OleDbParameter With {.ParameterName = strName, .OleDbType = intType}
+            Dim objParameter As New OleDbParameter
             lstParameters.Add(objParameter)
             Return objParameter
         End Function
