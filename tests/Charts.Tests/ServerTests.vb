@@ -4,6 +4,7 @@ Imports System.Net
 Imports System.Net.Sockets
 Imports System.Threading
 Imports System.Xml
+Imports XPTable.Models
 
 ''' <summary>
 ''' The server jobs through ModServerHandler and the download queue pump, against a small SOAP
@@ -28,10 +29,11 @@ Public Class ServerTests
     Public Sub RefusedVerificationLeavesVerificationError()
         Using objServer As New SoapServer
             objServer.Refuse = "REFUSED"
-            Dim strID As String = RunQueue(objServer, "Refused")(0)
+            Dim objRow As Row = RunQueue(objServer, "Refused")(0)
             Assert.Equal({"GET /dl/Refused.zip", "InsertChartsDownloadEntry 5 REFUSED 1 tok-a ChartsDesktop"}, objServer.lstCalls)
-            Assert.Equal(2, ModDatabaseHandler.GetDownloadItem(strID).Status)
-            Assert.Contains("failed verification. Reason: Unknown download failure (-301)", Init.Framework.TextBoxDownloadLog.Text)
+            Assert.Equal("Verification error", objRow.Cells(3).Text)
+            Assert.Equal("Unknown download failure (-301)", objRow.Cells(4).Text)
+            Assert.Equal(2, ModDatabaseHandler.GetDownloadItem(objRow.Tag.ToString).Status)
             Assert.False(File.Exists(Init.strAppPath & "Refused.txt"))
         End Using
     End Sub
@@ -66,22 +68,22 @@ Public Class ServerTests
 
     ''' <summary>
     ''' Queues one DAC archive per name as other downloads, presses Start Download and pumps the
-    ''' form's messages until the queue has stopped; returns the download IDs.
+    ''' form's messages until the queue has stopped; returns the queue table rows the pump took.
     ''' </summary>
-    Private Shared Function RunQueue(ByVal objServer As SoapServer, ParamArray arNames() As String) As String()
+    Private Shared Function RunQueue(ByVal objServer As SoapServer, ParamArray arNames() As String) As Row()
         ModDownloadHandler.DownloadQueueProcessRow = Nothing
         For intStatus As Integer = -2 To 4 : ModDatabaseHandler.BulkDeleteDownloadItems(intStatus) : Next
         Dim objHandle As IntPtr = Init.Framework.Handle
         ModDownloadHandler.AddItemToDownloadQueue(arNames.Select(Function(n) CObj(New OtherDownloadItem(n, "DAC", n, New Version(1, 0), objServer.strDomain & "/dl/" & n & ".zip", "", 5, False))).ToArray)
-        Dim arIDs() As String = Enumerable.Range(0, arNames.Length).Select(Function(x) ModDownloadHandler.GetDownloadTableRowID(x)).ToArray
         Init.Framework.ToolStripButtonQueueProcess.PerformClick()
+        Dim arRows() As Row = Enumerable.Range(0, arNames.Length).Select(Function(x) Init.Framework.TableModelDownloadProgress.Rows(x)).ToArray
         Dim dtEnd As Date = Date.Now.AddSeconds(30)
         Do While Init.Framework.doPerformDownloads AndAlso Date.Now < dtEnd
             Application.DoEvents()
             Thread.Sleep(20)
         Loop
         Assert.False(Init.Framework.doPerformDownloads)
-        Return arIDs
+        Return arRows
     End Function
 
     Private Shared Function Table(ByVal strName As String, ByVal strColumns As String, ParamArray arRows()() As Object) As DataSet
