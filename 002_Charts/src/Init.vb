@@ -114,6 +114,10 @@ Module Init
             SetValue(Registry.CurrentUser, "AppPath", strAppPath, RegistryValueKind.String, strRegPath)
         End If
 
+        ' With no installer-written AppPath, the install folder is the data folder. It is taken as
+        ' an absolute path, because Mono maps backslash paths only when they are absolute.
+        If String.IsNullOrEmpty(strAppPath) Then strAppPath = Application.StartupPath & "\"
+
         strAppPathLegacyA = GetValue(Registry.LocalMachine, "AppPathLegacyA", strRegPath, False)
         strAppPathLegacyB = GetValue(Registry.LocalMachine, "AppPathLegacyB", strRegPath, False)
         strAppPathLegacyC = GetValue(Registry.LocalMachine, "AppPathLegacyC", strRegPath, False)
