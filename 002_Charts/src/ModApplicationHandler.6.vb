@@ -456,8 +456,9 @@ Partial Module ModApplicationHandler
         'FORCE-UPDATE ALL PRODUCT SETTINGS
 
 
-        ' contents of settings always will be forced-updated to the latest release
-        SetProductSetting("serverDomain", "https://www.chartvendor.example")
+        ' contents of settings always will be forced-updated to the latest release, except the
+        ' server URL that Settings > Connection chose
+        If GetProductSetting("serverDomain").ToString.Length = 0 Then SetProductSetting("serverDomain", "https://www.chartvendor.example")
         ' These settings sit outside any column check, so every start overwrites whatever was
         ' stored in them.
         SetProductSetting("supportURL", "http://forum.chartvendor.example")
