@@ -10,12 +10,12 @@ Imports System.Text
 Module ModLicensingHandler
 
     ''' <summary>
-    ''' Offline grace: a successful server sync at most this many days ago ("Server sync required
-    ''' at least once per week") ...
+    ''' Offline grace: the last successful server sync at most this many days ago ("Server sync
+    ''' required at least once per week").
     ''' </summary>
     Public Const intOfflineDaysMax As Integer = 7
     ''' <summary>
-    ''' ... and fewer than this many offline starts since that sync.
+    ''' Offline grace: fewer than this many offline starts since the last successful sync.
     ''' </summary>
     Public Const intOfflineStartsMax As Integer = 10
 

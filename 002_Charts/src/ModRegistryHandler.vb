@@ -15,21 +15,13 @@ Module ModRegistryHandler
     End Sub
 
     Public Function ValueExists(ByVal objRoot As RegistryKey, ByVal strPath As String, ByVal strName As String, ByVal blDisplayErrors As Boolean) As Boolean
-        Try
-            Using objKey As RegistryKey = objRoot.OpenSubKey(strPath)
-                Return objKey IsNot Nothing AndAlso objKey.GetValue(strName) IsNot Nothing
-            End Using
-        Catch ex As Exception
-            If blDisplayErrors Then DisplayUserDialog("Unable to read " & strName & " from the registry." & vbNewLine & vbNewLine & ex.Message, MsgBoxStyle.Exclamation, "Registry")
-            Return False
-        End Try
+        Return ReadValue(objRoot, strPath, strName, blDisplayErrors) IsNot Nothing
     End Function
 
     Public Function GetValue(ByVal objRoot As RegistryKey, ByVal strName As String, ByVal strPath As String, ByVal blDisplayErrors As Boolean) As String
-        If Not ValueExists(objRoot, strPath, strName, blDisplayErrors) Then Return ""
-        Using objKey As RegistryKey = objRoot.OpenSubKey(strPath)
-            Return objKey.GetValue(strName).ToString
-        End Using
+        Dim objValue As Object = ReadValue(objRoot, strPath, strName, blDisplayErrors)
+        If objValue Is Nothing Then Return ""
+        Return objValue.ToString
     End Function
 
     ''' <summary>
@@ -40,5 +32,20 @@ Module ModRegistryHandler
             objKey.SetValue(strName, objValue, objKind)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' The value, or Nothing when the key or value is missing or cannot be read.
+    ''' </summary>
+    Private Function ReadValue(ByVal objRoot As RegistryKey, ByVal strPath As String, ByVal strName As String, ByVal blDisplayErrors As Boolean) As Object
+        Try
+            Using objKey As RegistryKey = objRoot.OpenSubKey(strPath)
+                If objKey Is Nothing Then Return Nothing
+                Return objKey.GetValue(strName)
+            End Using
+        Catch ex As Exception
+            If blDisplayErrors Then DisplayUserDialog("Unable to read " & strName & " from the registry." & vbNewLine & vbNewLine & ex.Message, MsgBoxStyle.Exclamation, "Registry")
+            Return Nothing
+        End Try
+    End Function
 
 End Module
