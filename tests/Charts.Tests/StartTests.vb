@@ -18,18 +18,18 @@ Public Class StartTests
         CreateEnrouteOnlineIndexItem(New EnrouteChartIndexItem With {.ChartCode = "NZ01H", .ChartRegion = "Pacific", .ChartName = "NZ 01H", .BatchNumber = 2})
         CreateVideoOnlineIndexItem(New VideoIndexItem(New Video("TEASER1", "Teaser", "Basics", 10, 60, 1, 0, "20260101", "", "Lorravo", "", "", 1, False, False), "TEASER1.zip", "vid/", "", 0, 0, 0, "", False))
         Dim objHandle As IntPtr = Init.Framework.Handle
+        Init.Framework.StatusBarMainPanelItemInfo4.Text = ""
 
         Using objDialogs As New DialogWatcher
             ModApplicationHandler.InitializeApplication()
             Assert.False(Init.Framework.TabControlFramework.Enabled)
-            WaitFor(Function() Init.Framework.StatusBarMainPanelItemInfo4.Icon IsNot Nothing)
+            WaitFor(Function() Init.Framework.TabControlFramework.Enabled)
             Assert.Empty(objDialogs.lstTitles)
         End Using
 
         With Init.Framework
             Assert.Equal("Lorravo Charts", .strApplicationOwnerName & " " & .strApplicationName)
             Assert.NotNull(Init.AppVersion)
-            Assert.True(.TabControlFramework.Enabled)
             Assert.False(.PanelGUIOverlay.Visible)
             Assert.Equal("Offline", .StatusBarMainPanelItemInfo4.Text)
             Assert.Contains(.TreeViewCountries.Nodes.Cast(Of TreeNode), Function(n) n.Text = "New Zealand (NZ)")
