@@ -27,8 +27,9 @@ Partial Module ModApplicationHandler
 
     ''' <summary>
     ''' Last start step of Main_Load: names and version, server and proxy settings, the login gate,
-    ''' the download queue and the bookmark and route menus. The overlay then covers the tabs until
-    ''' the server sync (or the offline grant) fills the trees and enables them.
+    ''' the download queue, the bookmark and route menus and the idle viewer toolbars. The overlay
+    ''' then covers the tabs until the server sync (or the offline grant) fills the trees and
+    ''' enables them.
     ''' </summary>
     Public Sub InitializeApplication()
         Init.AppVersion = Assembly.GetExecutingAssembly().GetName().Version
@@ -52,6 +53,10 @@ Partial Module ModApplicationHandler
         UpdateDownloadProcessTable()
         CreateBookmarksMenu()
         CreateRoutesMenu()
+        ' No chart or video is open yet, so their toolbars start switched off.
+        DeactivateAirportChartToolbar()
+        DeactivateEnrouteChartToolbar()
+        DeactivateVideoControls()
 
         Framework.Controls.SetChildIndex(Framework.PanelGUIOverlay, 0)
         Framework.TabControlFramework.Enabled = False
