@@ -1,5 +1,4 @@
 Imports System.Net
-Imports System.Net.Sockets
 Imports System.Threading
 
 ''' <summary>
@@ -13,7 +12,7 @@ Public Class StartTests
     <Fact>
     Public Sub MainWindowComesUpFilledFromTheDatabase()
         TestApp.Start()
-        Register("http://127.0.0.1:" & FreePort(), Now.AddDays(-1), 0)
+        Register("http://127.0.0.1:" & LocalServer.FreePort(), Now.AddDays(-1), 0)
         CreateAirportOnlineIndexItem(New AirportIndexItem With {.ICAOCode = "NZAA", .CountryCode = "NZ", .CountryName = "New Zealand", .CityName = "Auckland", .AirportName = "Auckland", .BatchNumber = 3})
         CreateEnrouteOnlineIndexItem(New EnrouteChartIndexItem With {.ChartCode = "NZ01H", .ChartRegion = "Pacific", .ChartName = "NZ 01H", .BatchNumber = 2})
         CreateVideoOnlineIndexItem(New VideoIndexItem(New Video("TEASER1", "Teaser", "Basics", 10, 60, 1, 0, "20260101", "", "Lorravo", "", "", 1, False, False), "TEASER1.zip", "vid/", "", 0, 0, 0, "", False))
@@ -22,8 +21,9 @@ Public Class StartTests
 
         Using objDialogs As New DialogWatcher
             ModApplicationHandler.InitializeApplication()
-            Assert.False(Init.Framework.TabControlFramework.Enabled)
-            WaitFor(Function() Init.Framework.TabControlFramework.Enabled)
+            ' The offline grant may come back before InitializeApplication returns; the status text
+            ' is the last thing it sets.
+            WaitFor(Function() Init.Framework.StatusBarMainPanelItemInfo4.Text = "Offline")
             Assert.Empty(objDialogs.lstTitles)
         End Using
 
@@ -31,7 +31,7 @@ Public Class StartTests
             Assert.Equal("Lorravo Charts", .strApplicationOwnerName & " " & .strApplicationName)
             Assert.NotNull(Init.AppVersion)
             Assert.False(.PanelGUIOverlay.Visible)
-            Assert.Equal("Offline", .StatusBarMainPanelItemInfo4.Text)
+            Assert.True(.TabControlFramework.Enabled)
             Assert.Contains(.TreeViewCountries.Nodes.Cast(Of TreeNode), Function(n) n.Text = "New Zealand (NZ)")
             Assert.Contains(.TreeViewEnrouteCharts.Nodes.Cast(Of TreeNode), Function(n) n.Text.Trim = "Pacific")
             Assert.NotEmpty(.TreeViewVideos.Nodes)
@@ -41,11 +41,11 @@ Public Class StartTests
     <Fact>
     Public Sub OfflineStartsEndAtTheLimitAndAfterAWeek()
         TestApp.Start()
-        Register("http://127.0.0.1:" & FreePort(), Now.AddDays(-6), ModLicensingHandler.intOfflineStartsMax - 1)
+        Register("http://127.0.0.1:" & LocalServer.FreePort(), Now.AddDays(-6), ModLicensingHandler.intOfflineStartsMax - 1)
         Assert.True(ModLicensingHandler.GrantOfflineUse())
-        Register("http://127.0.0.1:" & FreePort(), Now.AddDays(-6), ModLicensingHandler.intOfflineStartsMax)
+        Register("http://127.0.0.1:" & LocalServer.FreePort(), Now.AddDays(-6), ModLicensingHandler.intOfflineStartsMax)
         Assert.False(ModLicensingHandler.GrantOfflineUse())
-        Register("http://127.0.0.1:" & FreePort(), Now.AddDays(-8), 0)
+        Register("http://127.0.0.1:" & LocalServer.FreePort(), Now.AddDays(-8), 0)
         Assert.False(ModLicensingHandler.GrantOfflineUse())
         SetProductSetting("machineIdent", "another machine")
         Assert.False(ModLicensingHandler.MachineRegistrationOK())
@@ -54,7 +54,7 @@ Public Class StartTests
     <Fact>
     Public Sub UnregisteredMachineLogsInAndAWrongPasswordStoresNothing()
         TestApp.Start()
-        Using objServer As New RestServer, objDialogs As New DialogWatcher("wrong", "right")
+        Using objServer As LocalServer = RestServer(), objDialogs As New DialogWatcher("wrong", "right")
             ModLicensingHandler.Unregister()
             Init.Framework.strServerDomain = objServer.strDomain
             ModLicensingHandler.ValidateLicense()
@@ -104,13 +104,6 @@ Public Class StartTests
 
     Private Shared Function OfflineKey(ByVal strPlaceholder As String) As String
         Return "42" & GetComputerSpecificString() & strPlaceholder
-    End Function
-
-    Private Shared Function FreePort() As Integer
-        Dim objPort As New TcpListener(IPAddress.Loopback, 0)
-        objPort.Start()
-        FreePort = CType(objPort.LocalEndpoint, IPEndPoint).Port
-        objPort.Stop()
     End Function
 
     Private Shared Sub WaitFor(ByVal fnDone As Func(Of Boolean))
@@ -177,43 +170,17 @@ Public Class StartTests
     ''' POST /api/1/token?grant_type=password: user pilot with password right gets token tok-1 and
     ''' user 42; anything else gets 401.
     ''' </summary>
-    Private Class RestServer
-        Implements IDisposable
-
-        Public strDomain As String = "http://127.0.0.1:" & FreePort()
-        Private objListener As New HttpListener
-
-        Public Sub New()
-            objListener.Prefixes.Add(strDomain & "/")
-            objListener.Start()
-            Dim objThread As New Thread(AddressOf Serve)
-            objThread.IsBackground = True
-            objThread.Start()
-        End Sub
-
-        Private Sub Serve()
-            Do
-                Dim objContext As HttpListenerContext
-                Try
-                    objContext = objListener.GetContext()
-                Catch ex As Exception
-                    Return
-                End Try
-                Dim strBody As String = New StreamReader(objContext.Request.InputStream).ReadToEnd
-                Dim bytReply() As Byte = {}
-                If objContext.Request.Url.AbsolutePath = "/api/1/token" AndAlso strBody.Contains("""username"":""pilot""") AndAlso strBody.Contains("""user_password"":""right""") Then
-                    bytReply = Text.Encoding.UTF8.GetBytes("{""token"":""tok-1"",""user"":{""user_id"":42,""username"":""pilot""}}")
-                Else
-                    objContext.Response.StatusCode = 401
-                End If
-                objContext.Response.OutputStream.Write(bytReply, 0, bytReply.Length)
-                objContext.Response.Close()
-            Loop
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            objListener.Close()
-        End Sub
-    End Class
+    Private Shared Function RestServer() As LocalServer
+        Return New LocalServer(Sub(objContext)
+                                   Dim strBody As String = New StreamReader(objContext.Request.InputStream).ReadToEnd
+                                   Dim bytReply() As Byte = {}
+                                   If objContext.Request.Url.AbsolutePath = "/api/1/token" AndAlso strBody.Contains("""username"":""pilot""") AndAlso strBody.Contains("""user_password"":""right""") Then
+                                       bytReply = Text.Encoding.UTF8.GetBytes("{""token"":""tok-1"",""user"":{""user_id"":42,""username"":""pilot""}}")
+                                   Else
+                                       objContext.Response.StatusCode = 401
+                                   End If
+                                   objContext.Response.OutputStream.Write(bytReply, 0, bytReply.Length)
+                               End Sub)
+    End Function
 
 End Class
