@@ -1,7 +1,4 @@
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Runtime.InteropServices
-Imports System.Threading
 Imports XPTable.Models
 
 ''' <summary>
@@ -18,11 +15,12 @@ Public Class HttpTests
         Dim objRow As Row = QueueRow()
         Dim strFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString & ".dat")
 
-        Using objServer As New OneRequestServer(200, bytBody)
-            Init.Framework.AxHttp1.Url = objServer.strUrl
+        Dim lstUserAgents As New List(Of String)
+        Using objServer As LocalServer = Server(200, bytBody, lstUserAgents)
+            Init.Framework.AxHttp1.Url = objServer.strDomain & "/file.zip"
             Init.Framework.AxHttp1.UserAgent = "Charts test"
             Init.Framework.AxHttp1.Get(strFile)
-            Assert.Equal("Charts test", objServer.strUserAgent)
+            Assert.Equal("Charts test", lstUserAgents.Single())
         End Using
 
         Assert.Equal(bytBody, File.ReadAllBytes(strFile))
@@ -38,8 +36,8 @@ Public Class HttpTests
         Dim objRow As Row = QueueRow()
         Dim strFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString & ".dat")
 
-        Using objServer As New OneRequestServer(404, New Byte() {})
-            Init.Framework.AxHttp1.Url = objServer.strUrl
+        Using objServer As LocalServer = Server(404, New Byte() {}, New List(Of String))
+            Init.Framework.AxHttp1.Url = objServer.strDomain & "/file.zip"
             Init.Framework.AxHttp1.UserAgent = "Charts test"
             Dim ex As COMException = Assert.Throws(Of COMException)(Sub() Init.Framework.AxHttp1.Get(strFile))
             Assert.Equal(CInt(EvlaLio.ErrorConstants.httpInvalidServerRespons), CInt((2 ^ 31 + ex.ErrorCode) Mod 2 ^ 16))
@@ -58,41 +56,14 @@ Public Class HttpTests
         Return objRow
     End Function
 
-    ''' <summary>An HttpListener on 127.0.0.1 that answers one GET with the given status and body.</summary>
-    Private Class OneRequestServer
-        Implements IDisposable
-
-        Public strUrl As String
-        Public strUserAgent As String
-        Private objListener As New HttpListener
-        Private objThread As Thread
-
-        Public Sub New(ByVal intStatus As Integer, ByVal bytBody As Byte())
-            Dim objPort As New TcpListener(IPAddress.Loopback, 0)
-            objPort.Start()
-            strUrl = "http://127.0.0.1:" & CType(objPort.LocalEndpoint, IPEndPoint).Port & "/"
-            objPort.Stop()
-            objListener.Prefixes.Add(strUrl)
-            objListener.Start()
-            strUrl &= "file.zip"
-            objThread = New Thread(Sub()
-                                       Try
-                                           Dim objContext As HttpListenerContext = objListener.GetContext()
-                                           strUserAgent = objContext.Request.UserAgent
-                                           objContext.Response.StatusCode = intStatus
-                                           objContext.Response.ContentLength64 = bytBody.Length
-                                           objContext.Response.OutputStream.Write(bytBody, 0, bytBody.Length)
-                                           objContext.Response.Close()
-                                       Catch ex As Exception
-                                       End Try
-                                   End Sub)
-            objThread.IsBackground = True
-            objThread.Start()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            objListener.Close()
-        End Sub
-    End Class
+    ''' <summary>A local server that answers every GET with the given status and body.</summary>
+    Private Shared Function Server(ByVal intStatus As Integer, ByVal bytBody As Byte(), ByVal lstUserAgents As List(Of String)) As LocalServer
+        Return New LocalServer(Sub(objContext)
+                                   lstUserAgents.Add(objContext.Request.UserAgent)
+                                   objContext.Response.StatusCode = intStatus
+                                   objContext.Response.ContentLength64 = bytBody.Length
+                                   objContext.Response.OutputStream.Write(bytBody, 0, bytBody.Length)
+                               End Sub)
+    End Function
 
 End Class

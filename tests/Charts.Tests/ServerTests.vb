@@ -1,7 +1,6 @@
 Imports System.Data
 Imports ICSharpCode.SharpZipLib.Zip
 Imports System.Net
-Imports System.Net.Sockets
 Imports System.Threading
 Imports System.Xml
 Imports XPTable.Models
@@ -114,56 +113,40 @@ Public Class ServerTests
         Public dsOther As DataSet
         Public dicHistory As New Dictionary(Of String, DataSet)
         Public Refuse As String = ""
-        Private objListener As New HttpListener
+        Private objServer As LocalServer
 
         Public Sub New()
             TestApp.Start()
-            Dim objPort As New TcpListener(IPAddress.Loopback, 0)
-            objPort.Start()
-            strDomain = "http://127.0.0.1:" & CType(objPort.LocalEndpoint, IPEndPoint).Port
-            objPort.Stop()
-            objListener.Prefixes.Add(strDomain & "/")
-            objListener.Start()
+            objServer = New LocalServer(AddressOf Answer)
+            strDomain = objServer.strDomain
             Init.Framework.strServerDomain = strDomain
             Init.Framework.strAccessToken = "tok-a"
             If Init.AppVersion Is Nothing Then Init.AppVersion = GetType(Init).Assembly.GetName.Version
-            Dim objThread As New Thread(AddressOf Serve)
-            objThread.IsBackground = True
-            objThread.Start()
         End Sub
 
-        Private Sub Serve()
-            Do
-                Dim objContext As HttpListenerContext
-                Try
-                    objContext = objListener.GetContext()
-                Catch ex As Exception
-                    Return
-                End Try
-                Dim objResponse As HttpListenerResponse = objContext.Response
-                Dim bytBody() As Byte
-                If objContext.Request.HttpMethod = "GET" Then
-                    Dim strPath As String = objContext.Request.Url.AbsolutePath
-                    lstCalls.Add("GET " & strPath)
-                    bytBody = Zip(Path.GetFileNameWithoutExtension(strPath) & ".txt")
-                Else
-                    Dim objRequest As New XmlDocument
-                    objRequest.Load(objContext.Request.InputStream)
-                    Dim objCall As XmlElement = objRequest.GetElementsByTagName("Body", "http://schemas.xmlsoap.org/soap/envelope/")(0).FirstChild
-                    Dim strCall As String = objCall.LocalName
-                    Dim arValues = objCall.ChildNodes.Cast(Of XmlNode).Select(Function(n) n.InnerText)
-                    lstCalls.Add(strCall & " " & String.Join(" ", arValues.Where(Function(v) v.Length > 0)))
-                    Dim dsResult As DataSet = Nothing
-                    If strCall = "GetOtherDownloads" Then dsResult = dsOther
-                    If strCall = "GetDownloadHistoryWithAccessToken" Then dsResult = dicHistory(arValues(0))
-                    If strCall = "InsertChartsDownloadEntry" AndAlso arValues(1) = Refuse Then objResponse.StatusCode = 500
-                    bytBody = Envelope(strCall, dsResult, objResponse.StatusCode = 500)
-                    objResponse.ContentType = "text/xml; charset=utf-8"
-                End If
-                objResponse.ContentLength64 = bytBody.Length
-                objResponse.OutputStream.Write(bytBody, 0, bytBody.Length)
-                objResponse.Close()
-            Loop
+        Private Sub Answer(ByVal objContext As HttpListenerContext)
+            Dim objResponse As HttpListenerResponse = objContext.Response
+            Dim bytBody() As Byte
+            If objContext.Request.HttpMethod = "GET" Then
+                Dim strPath As String = objContext.Request.Url.AbsolutePath
+                lstCalls.Add("GET " & strPath)
+                bytBody = Zip(Path.GetFileNameWithoutExtension(strPath) & ".txt")
+            Else
+                Dim objRequest As New XmlDocument
+                objRequest.Load(objContext.Request.InputStream)
+                Dim objCall As XmlElement = objRequest.GetElementsByTagName("Body", "http://schemas.xmlsoap.org/soap/envelope/")(0).FirstChild
+                Dim strCall As String = objCall.LocalName
+                Dim arValues = objCall.ChildNodes.Cast(Of XmlNode).Select(Function(n) n.InnerText)
+                lstCalls.Add(strCall & " " & String.Join(" ", arValues.Where(Function(v) v.Length > 0)))
+                Dim dsResult As DataSet = Nothing
+                If strCall = "GetOtherDownloads" Then dsResult = dsOther
+                If strCall = "GetDownloadHistoryWithAccessToken" Then dsResult = dicHistory(arValues(0))
+                If strCall = "InsertChartsDownloadEntry" AndAlso arValues(1) = Refuse Then objResponse.StatusCode = 500
+                bytBody = Envelope(strCall, dsResult, objResponse.StatusCode = 500)
+                objResponse.ContentType = "text/xml; charset=utf-8"
+            End If
+            objResponse.ContentLength64 = bytBody.Length
+            objResponse.OutputStream.Write(bytBody, 0, bytBody.Length)
         End Sub
 
         Private Shared Function Envelope(ByVal strCall As String, ByVal dsResult As DataSet, ByVal blFault As Boolean) As Byte()
@@ -199,7 +182,7 @@ Public Class ServerTests
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
-            objListener.Close()
+            objServer.Dispose()
         End Sub
     End Class
 
