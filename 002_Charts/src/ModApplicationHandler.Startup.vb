@@ -45,10 +45,11 @@ Partial Module ModApplicationHandler
         Init.ProxyServerCredentialsUsername = GetProductSetting("proxyCredentialsUsername").ToString
         Init.ProxyServerCredentialsPassword = GetProductSetting("proxyCredentialsPassword").ToString
         Init.ProxyServerCredentialsDomain = GetProductSetting("proxyCredentialsDomain").ToString
+
+        ' The login dialog may change the server URL, so the links are set after it.
+        ModLicensingHandler.ValidateLicense()
         SetWebAccountLink()
         SetSubscriptionLink()
-
-        ModLicensingHandler.ValidateLicense()
 
         UpdateDownloadProcessTable()
         CreateBookmarksMenu()
@@ -63,8 +64,18 @@ Partial Module ModApplicationHandler
         ServerSync()
     End Sub
 
+    ''' <summary>
+    ''' Enables the tabs after a sync or the offline grant, and clears the Offline panel that the
+    ''' offline path sets afterwards.
+    ''' </summary>
     Public Sub EnableCoreGUI()
         Framework.TabControlFramework.Enabled = True
+        With Framework.StatusBarMainPanelItemInfo4
+            .Text = ""
+            .ToolTipText = ""
+            .Tag = Nothing
+            .Icon = Nothing
+        End With
     End Sub
 
 #End Region

@@ -17,8 +17,11 @@ Module ModErrorHandler
 
 		If blCloseApplication = True Then
 
-			' Explorer opens the log folder, then End stops the process at once.
-			System.Diagnostics.Process.Start("explorer.exe", Init.strLogPath)
+			' Explorer opens the log folder where there is one, then End stops the process at once.
+			Try
+				System.Diagnostics.Process.Start("explorer.exe", Init.strLogPath)
+			Catch
+			End Try
 			End
 
 		End If

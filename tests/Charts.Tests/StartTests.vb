@@ -36,6 +36,17 @@ Public Class StartTests
             Assert.Contains(.TreeViewEnrouteCharts.Nodes.Cast(Of TreeNode), Function(n) n.Text.Trim = "Pacific")
             Assert.NotEmpty(.TreeViewVideos.Nodes)
         End With
+
+        ' A click on the Offline panel syncs again (ServerSync); once the server answers, the panel
+        ' is cleared. The download queue is kept from starting.
+        Using objServer As LocalServer = RestServer(), objDialogs As New DialogWatcher
+            Init.Framework.strServerDomain = objServer.strDomain
+            Init.Framework.doPerformDownloads = True
+            ModApplicationHandler.ServerSync()
+            WaitFor(Function() Init.Framework.StatusBarMainPanelItemInfo4.Text = "")
+            Init.Framework.doPerformDownloads = False
+        End Using
+        Assert.Null(Init.Framework.StatusBarMainPanelItemInfo4.Tag)
     End Sub
 
     <Fact>
@@ -54,16 +65,23 @@ Public Class StartTests
     <Fact>
     Public Sub UnregisteredMachineLogsInAndAWrongPasswordStoresNothing()
         TestApp.Start()
+        Dim strServer As String
         Using objServer As LocalServer = RestServer(), objDialogs As New DialogWatcher("wrong", "right")
+            ' Started with the old server stored; the login dialog's Connection Settings choose this one.
+            strServer = objServer.strDomain
             ModLicensingHandler.Unregister()
-            Init.Framework.strServerDomain = objServer.strDomain
-            ModLicensingHandler.ValidateLicense()
+            SetProductSetting("serverDomain", "http://127.0.0.1:" & LocalServer.FreePort())
+            objDialogs.strServerURL = strServer
+            Init.Framework.doPerformDownloads = True
+            ModApplicationHandler.InitializeApplication()
+            WaitFor(Function() Init.Framework.TabControlFramework.Enabled)
+            Init.Framework.doPerformDownloads = False
 
-            Assert.Equal(2, objDialogs.lstTitles.Count)
             Assert.EndsWith("Couldn't verify account.", objDialogs.lstTitles(0))
             Assert.False(objDialogs.blRegisteredAfterRefusal)
             Assert.EndsWith("Login Successful", objDialogs.lstTitles(1))
         End Using
+        Assert.Equal(strServer & "/Subscription.aspx", Init.Framework.strSubscriptionLink)
         Assert.Equal("tok-1", GetProductSetting("accessToken"))
         Assert.Equal(42, CInt(GetProductSetting("userID")))
         Assert.Equal(42, Init.Framework.intUserID)
@@ -124,8 +142,11 @@ Public Class StartTests
 
         Public lstTitles As New List(Of String)
         Public blRegisteredAfterRefusal As Boolean
+        ''' <summary>When set, entered first through the login dialog's Connection Settings.</summary>
+        Public strServerURL As String
         Private arPasswords() As String
         Private intAttempts As Integer
+        Private blSettingsOpened As Boolean
         Private lstSeen As New List(Of Form)
         Private objTimer As Threading.Timer
 
@@ -144,6 +165,17 @@ Public Class StartTests
                         If objForm.Text.EndsWith("Couldn't verify account.") Then blRegisteredAfterRefusal = ModLicensingHandler.MachineRegistrationOK()
                         lstTitles.Add(objForm.Text)
                         objForm.BeginInvoke(New MethodInvoker(AddressOf objForm.Close))
+                    ElseIf TypeOf objForm Is FormSettings AndAlso strServerURL IsNot Nothing Then
+                        Dim objSettings As FormSettings = objForm
+                        Dim strURL As String = strServerURL
+                        strServerURL = Nothing
+                        objSettings.BeginInvoke(New MethodInvoker(Sub()
+                                                                      objSettings.TextBoxConnectionServerURL.Text = strURL
+                                                                      objSettings.ButtonOK.PerformClick()
+                                                                  End Sub))
+                    ElseIf TypeOf objForm Is FormRegisterProduct AndAlso strServerURL IsNot Nothing Then
+                        If Not blSettingsOpened Then objForm.BeginInvoke(New MethodInvoker(AddressOf CType(objForm, FormRegisterProduct).ButtonConnectionSettings.PerformClick))
+                        blSettingsOpened = True
                     ElseIf TypeOf objForm Is FormRegisterProduct AndAlso intAttempts = lstTitles.Count AndAlso intAttempts < arPasswords.Length Then
                         Dim objLogin As FormRegisterProduct = objForm
                         Dim strPassword As String = arPasswords(intAttempts)
@@ -168,7 +200,7 @@ Public Class StartTests
 
     ''' <summary>
     ''' POST /api/1/token?grant_type=password: user pilot with password right gets token tok-1 and
-    ''' user 42; anything else gets 401.
+    ''' user 42; GET users/42 and its access data (none) answer; anything else gets 401.
     ''' </summary>
     Private Shared Function RestServer() As LocalServer
         Return New LocalServer(Sub(objContext)
@@ -176,6 +208,10 @@ Public Class StartTests
                                    Dim bytReply() As Byte = {}
                                    If objContext.Request.Url.AbsolutePath = "/api/1/token" AndAlso strBody.Contains("""username"":""pilot""") AndAlso strBody.Contains("""user_password"":""right""") Then
                                        bytReply = Text.Encoding.UTF8.GetBytes("{""token"":""tok-1"",""user"":{""user_id"":42,""username"":""pilot""}}")
+                                   ElseIf objContext.Request.Url.AbsolutePath = "/api/1/users/42" Then
+                                       bytReply = Text.Encoding.UTF8.GetBytes("{""user_id"":42,""username"":""pilot""}")
+                                   ElseIf objContext.Request.Url.AbsolutePath = "/api/1/users/42/access/data" Then
+                                       bytReply = Text.Encoding.UTF8.GetBytes("[]")
                                    Else
                                        objContext.Response.StatusCode = 401
                                    End If
