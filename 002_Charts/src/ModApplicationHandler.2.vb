@@ -251,8 +251,9 @@ Partial Module ModApplicationHandler
 
         If ModErrorHandler.DisplayUserDialog("This action will delete the route.", _
                                              vbOKCancel, "Remove Route") = vbOK Then
-            ' Remove from database
+            ' Remove from database and from the Routes menu
             ModDatabaseHandler.DeleteRoute(objRoute)
+            CreateRoutesMenu()
             Return Nothing
         Else
             Return objRoute

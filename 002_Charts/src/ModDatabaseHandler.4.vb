@@ -7,13 +7,13 @@ Imports System.Data.OleDb
 Partial Module ModDatabaseHandler
 
     ''' <summary>
-    ''' Wraps the text for a contains match and brackets the LIKE wildcards so they match literally,
-    ''' e.g. "A_B" becomes "%A[_]B%". "[" must be replaced first, or the brackets added for "%" and
-    ''' "_" would be escaped a second time. An empty token gives "%%", which matches any non-null
-    ''' value. A Nothing argument raises an error.
+    ''' Wraps the text for a contains match. "%" (FormFind's "*") and "_" stay LIKE wildcards for
+    ''' several characters and one character; "[" is bracketed so it matches literally, e.g. "A[B"
+    ''' becomes "%A[[]B%". An empty token gives "%%", which matches any non-null value. A Nothing
+    ''' argument raises an error.
     ''' </summary>
     Private Function FormatLikeValue(ByVal strText As String) As String
-        Return "%" & strText.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"
+        Return "%" & strText.Replace("[", "[[]") & "%"
     End Function
 
 #Region "Airport Tree View Population"

@@ -84,15 +84,16 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
-    Public Sub FindTakesTheUnderscoreLiterally()
+    Public Sub FindTakesTheUnderscoreAsOneCharacter()
         TestApp.Start()
         InstallAirport("BIHN", "North_Field")
         InstallAirport("BIHU", "NorthXField")
+        InstallAirport("BIHK", "NorthField")
         Init.Find = New FormFind("Airport")
 
         PrintAirportsForAirportsFind("h_f", "")
 
-        Assert.Equal({"BIHN"}, Init.Find.ListViewAirports.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        Assert.Equal({"BIHN", "BIHU"}, Init.Find.ListViewAirports.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).Where(Function(s) s.StartsWith("BIH")).OrderBy(Function(s) s))
     End Sub
 
     <Fact>

@@ -74,6 +74,18 @@ Public Class MenuTests
         Dim objOpened As Route = Init.Framework.TreeViewRoutes.Tag
         Assert.Equal("EKRN", objOpened.Departure.ICAOCode)
         Assert.Equal("EKCH", objOpened.Destination.ICAOCode)
+
+        ' Remove on the Routes toolbar, answered OK, takes it out of the menu too.
+        Dim objTimer As New Timer With {.Interval = 200}
+        AddHandler objTimer.Tick, Sub()
+                                      For Each objButton As Button In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").SelectMany(Function(f) f.Controls.OfType(Of Button)).Where(Function(b) b.Text = "OK").ToArray
+                                          objTimer.Stop()
+                                          objButton.PerformClick()
+                                      Next
+                                  End Sub
+        objTimer.Start()
+        Assert.Null(ModApplicationHandler.RemoveRoute(objOpened))
+        Assert.DoesNotContain(Init.Framework.ContextMenuToolbarRoutes.MenuItems.Cast(Of MenuItem), Function(m) m.Text = "EKRN to EKCH")
     End Sub
 
     <Fact>
