@@ -457,10 +457,9 @@ Partial Module ModApplicationHandler
                 strFilename = destDlg.FileName
                 GenerateExportFileCharts4("apt", "Export Airport Chart Database", strFilename)
 
-                ' The folder is stored with its trailing backslash, and only after the export
-                ' returned without throwing. A name with no backslash stores an empty path, which
-                ' falls back to Documents next time.
-                SetProductSetting("defaultBackupPath", strFilename.Substring(0, strFilename.LastIndexOf("\") + 1))
+                ' The folder is stored with its trailing separator, and only after the export
+                ' returned without throwing.
+                SetProductSetting("defaultBackupPath", strFilename.Substring(0, strFilename.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1))
             End If
 
             Exit Sub
@@ -500,9 +499,9 @@ Partial Module ModApplicationHandler
                 strFilename = destDlg.FileName
                 GenerateExportFileCharts4("enc", "Export Enroute Chart Database", strFilename)
 
-                ' The folder is stored with its trailing backslash and is shared with the other
+                ' The folder is stored with its trailing separator and is shared with the other
                 ' exports and imports.
-                SetProductSetting("defaultBackupPath", strFilename.Substring(0, strFilename.LastIndexOf("\") + 1))
+                SetProductSetting("defaultBackupPath", strFilename.Substring(0, strFilename.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1))
             End If
 
             Exit Sub
@@ -540,7 +539,7 @@ Partial Module ModApplicationHandler
                 ' Save document
                 strFilename = destDlg.FileName
                 GenerateExportFileCharts4("vid", "Export Video Database", strFilename)
-                SetProductSetting("defaultBackupPath", strFilename.Substring(0, strFilename.LastIndexOf("\") + 1))
+                SetProductSetting("defaultBackupPath", strFilename.Substring(0, strFilename.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1))
             End If
 
             Exit Sub

@@ -1841,12 +1841,12 @@ Module ModFileHandler
                                 intBytesRead = objInputStream.Read(bytFileContents, 0, 4096)
 
                                 ' Write the decrypted stream to the output stream
-                                If Not IsPathInsideFolder(strDataPath & sType, strDataPath & sType & "\" & objZipEntry.Name) Then
+                                If Not IsPathInsideFolder(strDataPath & sType.ToLower, strDataPath & sType.ToLower & "\" & objZipEntry.Name) Then
                                     Throw New IOException("Entry name points outside the data folder: " & objZipEntry.Name)
                                 End If
                                 ' FileMode.Create truncates, so files written by a failed first
                                 ' try are fully replaced on the second.
-                                objOutputStream = New FileStream(strDataPath & sType & "\" & objZipEntry.Name, FileMode.Create, FileAccess.Write)
+                                objOutputStream = New FileStream(strDataPath & sType.ToLower & "\" & objZipEntry.Name, FileMode.Create, FileAccess.Write)
                                 Do While intBytesRead > 0
                                     objOutputStream.Write(bytFileContents, 0, intBytesRead)
                                     intBytesRead = objInputStream.Read(bytFileContents, 0, 4096)
@@ -1868,14 +1868,14 @@ Module ModFileHandler
                                 objDownload.Type = sType
 
                                 ' Install the data item directly
-                                If InstallDownloadItem(objDownload, strDataPath & sType & "\" & objZipEntry.Name, False) = True Then
-                                    SetErrorLog("Completed importing " & x + 1 & "/" & intFileCount & ": " & objDownload.Name & " (" & strDataPath & sType & "\" & objZipEntry.Name & "), userName = " & strUserName)
+                                If InstallDownloadItem(objDownload, strDataPath & sType.ToLower & "\" & objZipEntry.Name, False) = True Then
+                                    SetErrorLog("Completed importing " & x + 1 & "/" & intFileCount & ": " & objDownload.Name & " (" & strDataPath & sType.ToLower & "\" & objZipEntry.Name & "), userName = " & strUserName)
                                 Else
-                                    SetErrorLog("Failed importing " & objDownload.Name & " (" & strDataPath & sType & "\" & objZipEntry.Name & ")")
+                                    SetErrorLog("Failed importing " & objDownload.Name & " (" & strDataPath & sType.ToLower & "\" & objZipEntry.Name & ")")
                                 End If
 
                             Catch ex As Exception
-                                SetErrorLog("Exception error when importing file (" & strDataPath & sType & "\" & objZipEntry.Name & "), error: " & ex.Message & ", userName = " & strUserName)
+                                SetErrorLog("Exception error when importing file (" & strDataPath & sType.ToLower & "\" & objZipEntry.Name & "), error: " & ex.Message & ", userName = " & strUserName)
                                 ' The retry depends on this exact exception message text.
                                 If ex.Message = "Invalid password" Then
                                     blInvalidPassword = True

@@ -86,6 +86,34 @@ Public Class ChartsTests
     End Sub
 
     <Fact>
+    Public Sub ExportedAirportDatabaseImportsAgainAfterTheAirportWasDeleted()
+        TestApp.Start()
+        ' An airport archive as the server sends it: aptinfo.xml under the item key.
+        Dim strArchive As String = Path.GetTempFileName()
+        Using objZip As New ZipOutputStream(File.Create(strArchive))
+            objZip.Password = SimpleHash.ComputeHash("lfpo", "SHA256", Encoding.UTF8.GetBytes("bFUjQkg4JhVmqtpv"))
+            Dim bytInfo() As Byte = Encoding.UTF8.GetBytes("<aptinfo><icaoCode>LFPO</icaoCode><countryCode>FR</countryCode><countryName>France</countryName><batchNumber>5</batchNumber><tblChart><chartCode>LFPO01dAOR01</chartCode><chartSize>1</chartSize><chartSlipInfo>[1-1] Airport chart</chartSlipInfo></tblChart></aptinfo>")
+            objZip.PutNextEntry(New ZipEntry("aptinfo.xml"))
+            objZip.Write(bytInfo, 0, bytInfo.Length)
+        End Using
+        Assert.True(ModApplicationHandler.InstallDownloadItem(New Download With {.Type = "APT", .ExternalID = "LFPO", .Name = "LFPO"}, strArchive, True))
+        Init.Framework.strUserName = "pilot"
+        Dim strExport As String = Path.GetTempFileName()
+        ModFileHandler.GenerateExportFileCharts4("apt", "Export Airport Chart Database", strExport)
+
+        Dim objAirport As Airport = ModDatabaseHandler.GetAirportByICAOCode("LFPO")
+        ModDatabaseHandler.DeleteAirport(objAirport)
+        ModFileHandler.DeleteAirport(objAirport)
+        ' Other tests' archives in the export are refused with a message.
+        Using CloseDialogs(New List(Of String))
+            ModFileHandler.ReadImportFileNDAC3(strExport, "APT", "Import Airport Chart Database")
+        End Using
+
+        Assert.NotNull(ModDatabaseHandler.GetChartByChartCode("LFPO01dAOR01"))
+        Assert.True(File.Exists(Init.strDataPath.Replace("\", "/") & "apt/lfpo.apt"))
+    End Sub
+
+    <Fact>
     Public Sub DownloadFromTheTreeQueuesOnlyWhatTheDemoAllows()
         TestApp.Start()
         ' An empty queue and index, so nothing earlier keeps an airport from being queued.
