@@ -14,7 +14,8 @@ Partial Module ModApplicationHandler
 
     ''' <summary>
     ''' True when there is no subscription and the item (Airport, EnrouteChart or Video) is not part
-    ''' of the demo set. With a subscription nothing is blocked.
+    ''' of the demo set. With a subscription nothing is blocked, and the enroute index overviews
+    ''' (region "_IDX") come with the free enroute index.
     ''' </summary>
     Public Function BlockedDemoAccess(ByVal objItem As Object) As Boolean
         If Framework.blSubscription Then Return False
@@ -22,6 +23,7 @@ Partial Module ModApplicationHandler
         If TypeOf objItem Is Airport Then
             Return Array.IndexOf(arDemoAirports, UCase(objItem.ICAOCode)) < 0
         ElseIf TypeOf objItem Is EnrouteChart Then
+            If objItem.ChartRegion = "_IDX" Then Return False
             Return UCase(objItem.ChartName) <> strDemoEnrouteChart And UCase(objItem.ChartCode) <> strDemoEnrouteChart
         ElseIf TypeOf objItem Is Video Then
             Return InStr(UCase(objItem.Category), strDemoVideoMarker) = 0 And InStr(UCase(objItem.Name), strDemoVideoMarker) = 0

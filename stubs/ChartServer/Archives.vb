@@ -7,7 +7,7 @@
 '   zip-encrypted with the install path's item key;
 ' - index archives (idx/aptidx.zip, idx/encidx.zip, idx/vididx.zip): the index XML with the
 '   install path's index key, fileHash = upper-case hex MD5 of each item archive; encidx.zip also
-'   holds IDX.<code>.pdf overviews under the reading path's fixed key.
+'   holds one IDX.<REGION>.pdf overview per region under the reading path's fixed key.
 ' Zip encryption writes random header bytes, so each archive is built once and kept in the
 ' store's cache folder (delete it after changing the catalogue).
 Imports System.Security.Cryptography
@@ -123,8 +123,10 @@ Friend Class Archives
                                                   End Sub)
         lstEntries.Add(Tuple.Create(strRoot & ".xml", bytIndex, strIndexKey))
         If strType = "ENC" Then
-            For Each objItem As XmlElement In arItems.Where(Function(i) i.Name = strElement)
-                lstEntries.Add(Tuple.Create("IDX." & ItemID(objItem) & ".pdf", Pdf(objItem.GetAttribute("chartName") & " overview", objItem.GetAttribute("chartRegion")), strChartKey))
+            ' One overview per region, named after the region: the program stores each as an
+            ' enroute chart whose code is the name's first 12 characters.
+            For Each strRegion As String In arItems.Where(Function(i) i.Name = strElement).Select(Function(i) Left(i.GetAttribute("chartRegion").ToUpper, 12)).Distinct
+                lstEntries.Add(Tuple.Create("IDX." & strRegion & ".pdf", Pdf(strRegion & " overview", "Enroute chart index"), strChartKey))
             Next
         End If
         Return Zip(lstEntries)

@@ -163,6 +163,9 @@ Public Class ChartsTests
         ModApplicationHandler.AccessEnrouteChart(objDemo)
         Assert.Same(objDemo, Init.Framework.objCurrentlyLoadedEnrouteChart)
         Assert.True(Init.Framework.DocumentEnrouteChart.HasDocument)
+
+        ' The region overviews of the free enroute index are open without a subscription.
+        Assert.False(ModApplicationHandler.BlockedDemoAccess(New EnrouteChart("AUSTRALIA", "_IDX", "AUSTRALIA", 0, 0, True)))
     End Sub
 
     ''' <summary>
