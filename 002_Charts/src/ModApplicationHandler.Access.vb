@@ -139,7 +139,9 @@ Partial Module ModApplicationHandler
         Framework.LabelVideoNameValue.Text = objVideo.Name
         Framework.LabelVideoAuthorValue.Text = objVideo.Author
         Framework.LabelVideoDVDNameValue.Text = objVideo.DVDName
-        Framework.LinkLabelVideoDVDURL.Text = objVideo.DVDURL
+        ' "Order DVD Online..." is offered only for a video with a DVD address.
+        Framework.LinkLabelVideoDVDURL.Visible = Len(objVideo.DVDURL) > 0
+        Framework.LinkLabelVideoDVDURL.Enabled = Len(objVideo.DVDURL) > 0
         Framework.TextBoxVideoDescriptionValue.Text = ModDatabaseHandler.GetVideoComments(If(objVideo.Local, 1, 2), objVideo.Code)
 
         If objVideo.Local Then

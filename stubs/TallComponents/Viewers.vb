@@ -87,6 +87,17 @@ Namespace TallComponents.Interaction.WinForms.Controls
             End Set
         End Property
 
+        ''' <summary>
+        ''' Arrow keys, with or without modifiers, are the viewer's own input, not focus navigation.
+        ''' </summary>
+        Protected Overrides Function IsInputKey(ByVal keyData As Keys) As Boolean
+            Select Case keyData And Keys.KeyCode
+                Case Keys.Left, Keys.Right, Keys.Up, Keys.Down
+                    Return True
+            End Select
+            Return MyBase.IsInputKey(keyData)
+        End Function
+
         Protected Overridable Sub Document_Changed(ByVal sender As Object, ByVal e As EventArgs)
             Invalidate()
         End Sub
@@ -216,12 +227,19 @@ Namespace TallComponents.Interaction.WinForms.Controls
         End Sub
 
         Public Sub RotatePageLeft(ByVal pageIndex As Integer)
-            Document.Pages(pageIndex).Orientation = (Document.Pages(pageIndex).Orientation + 270) Mod 360
-            ApplyZoomMode()
+            RotatePage(pageIndex, 270)
         End Sub
 
         Public Sub RotatePageRight(ByVal pageIndex As Integer)
-            Document.Pages(pageIndex).Orientation = (Document.Pages(pageIndex).Orientation + 90) Mod 360
+            RotatePage(pageIndex, 90)
+        End Sub
+
+        ''' <summary>
+        ''' A viewer that holds no such page does nothing.
+        ''' </summary>
+        Private Sub RotatePage(ByVal pageIndex As Integer, ByVal intDegrees As Integer)
+            If Document Is Nothing OrElse pageIndex < 0 OrElse pageIndex >= Document.Pages.Count Then Exit Sub
+            Document.Pages(pageIndex).Orientation = (Document.Pages(pageIndex).Orientation + intDegrees) Mod 360
             ApplyZoomMode()
         End Sub
 

@@ -10,9 +10,9 @@ Public Class VideoTests
     ''' <summary>
     ''' Installs a 90-second teaser (demo) video and opens it as a click in the video tree does.
     ''' </summary>
-    Private Shared Function OpenVideo(ByVal strCode As String) As Video
+    Private Shared Function OpenVideo(ByVal strCode As String, Optional ByVal strDVDURL As String = "") As Video
         TestApp.Start()
-        Dim objVideo As New Video(strCode, "Teaser " & strCode, "Teaser", 4, 90, 1, 1, "2020-01-01", "", "Author", "", "", 1, True, False)
+        Dim objVideo As New Video(strCode, "Teaser " & strCode, "Teaser", 4, 90, 1, 1, "2020-01-01", "", "Author", "", strDVDURL, 1, True, False)
         ModDatabaseHandler.CreateVideo(objVideo)
         Using objZip As New ZipOutputStream(File.Create(Init.strDataPath & "vid\" & strCode & ".vid"))
             objZip.Password = SimpleHash.ComputeHash(strCode.ToLower, "SHA256", Text.Encoding.UTF8.GetBytes("SALT_PLACEHOLDER"))
@@ -30,6 +30,16 @@ Public Class VideoTests
         Assert.Same(objVideo, Init.Framework.objCurrentlyLoadedVideo)
         Assert.True(Init.Framework.VlcControl1.IsPlaying)
         Assert.Equal(New Byte() {1, 2, 3, 4}, File.ReadAllBytes(Init.strDataPath & ModApplicationHandler.GetTemporaryVideoName(objVideo)))
+    End Sub
+
+    <Fact>
+    Public Sub OrderDvdLinkIsOfferedOnlyForAVideoWithADvdAddress()
+        OpenVideo("VIDDVD", "http://127.0.0.1/dvd")
+        Assert.True(Init.Framework.LinkLabelVideoDVDURL.Enabled)
+        Assert.Equal("Order DVD Online...", Init.Framework.LinkLabelVideoDVDURL.Text)
+
+        OpenVideo("VIDNODVD")
+        Assert.False(Init.Framework.LinkLabelVideoDVDURL.Enabled)
     End Sub
 
     <Fact>
