@@ -7,13 +7,13 @@ Imports System.Data.OleDb
 Partial Module ModDatabaseHandler
 
     ''' <summary>
-    ''' Wraps the text for a contains match. "%" (FormFind's "*") and "_" stay LIKE wildcards for
-    ''' several characters and one character; "[" is bracketed so it matches literally, e.g. "A[B"
-    ''' becomes "%A[[]B%". An empty token gives "%%", which matches any non-null value. A Nothing
-    ''' argument raises an error.
+    ''' Wraps the text for a contains match. The Find dialog's wildcards stay wildcards: "*" (as
+    ''' "%") for several characters and "_" for one; "[" is bracketed so it matches literally, e.g.
+    ''' "A[B*" becomes "%A[[]B%%". An empty token gives "%%", which matches any non-null value. A
+    ''' Nothing argument raises an error.
     ''' </summary>
     Private Function FormatLikeValue(ByVal strText As String) As String
-        Return "%" & strText.Replace("[", "[[]") & "%"
+        Return "%" & strText.Replace("[", "[[]").Replace("*", "%") & "%"
     End Function
 
 #Region "Airport Tree View Population"

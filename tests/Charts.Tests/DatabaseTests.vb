@@ -84,14 +84,14 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
-    Public Sub FindTakesTheUnderscoreAsOneCharacter()
+    Public Sub FindTakesTheStarAndTheUnderscoreAsWildcards()
         TestApp.Start()
         InstallAirport("BIHN", "North_Field")
         InstallAirport("BIHU", "NorthXField")
         InstallAirport("BIHK", "NorthField")
         Init.Find = New FormFind("Airport")
 
-        PrintAirportsForAirportsFind("h_f", "")
+        PrintAirportsForAirportsFind("n*h_f", "")
 
         Assert.Equal({"BIHN", "BIHU"}, Init.Find.ListViewAirports.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).Where(Function(s) s.StartsWith("BIH")).OrderBy(Function(s) s))
     End Sub
