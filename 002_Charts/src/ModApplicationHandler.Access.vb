@@ -148,7 +148,7 @@ Partial Module ModApplicationHandler
             strSource = ModFileHandler.ReadVideo(objVideo)
         Else
             Dim objIndexItem As VideoIndexItem = ModDatabaseHandler.GetVideoOnlineIndexItemByVideoCode(objVideo.Code)
-            If objIndexItem IsNot Nothing Then strSource = objIndexItem.FileURLPath
+            If objIndexItem IsNot Nothing Then strSource = objIndexItem.FileURLPath & objIndexItem.FileName
         End If
         If strSource.Length = 0 Then Exit Sub
 

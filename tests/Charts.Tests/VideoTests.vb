@@ -33,6 +33,23 @@ Public Class VideoTests
     End Sub
 
     <Fact>
+    Public Sub ASubscriberStreamsAVideoThatIsNotInstalledFromItsIndexAddress()
+        TestApp.Start()
+        Dim objVideo As New Video("VIDSTREAM", "Streamed", "Procedures", 4, 90, 1, 1, "2020-01-01", "", "Author", "", "", 1, False, True)
+        ModDatabaseHandler.CreateVideoOnlineIndexItem(New VideoIndexItem(objVideo, "VIDSTREAM.zip", "http://127.0.0.1/dl/vid/", "", 1, 1, 1, "", True))
+        Dim blSubscription As Boolean = Init.Framework.blSubscription
+        Init.Framework.blSubscription = True
+        Try
+            ModApplicationHandler.AccessVideo(objVideo)
+        Finally
+            Init.Framework.blSubscription = blSubscription
+        End Try
+
+        Assert.Equal("http://127.0.0.1/dl/vid/VIDSTREAM.zip", Init.Framework.VlcControl1.Media.MRL)
+        Assert.True(Init.Framework.VlcControl1.IsPlaying)
+    End Sub
+
+    <Fact>
     Public Sub OrderDvdLinkIsOfferedOnlyForAVideoWithADvdAddress()
         OpenVideo("VIDDVD", "http://127.0.0.1/dvd")
         Assert.True(Init.Framework.LinkLabelVideoDVDURL.Enabled)
