@@ -144,7 +144,9 @@ Public Class FormFind
         ' Allow wildcard to be input in querystrings. Change * to SQL LIKE's %.
         strQueryString = Trim(strQueryString)
         strQueryString = Replace(strQueryString, "*", "%")
-        strQueryString = Replace(strQueryString, "%%", "%")
+        Do While InStr(strQueryString, "%%") > 0
+            strQueryString = Replace(strQueryString, "%%", "%")
+        Loop
 
         ' Remove double spaces following eachother
         strQueryString = Replace(strQueryString, "  ", " ")
@@ -173,7 +175,9 @@ Public Class FormFind
         ' Allow wildcard to be input in querystrings. Change * to SQL LIKE's %.
         strQueryString = Trim(strQueryString)
         strQueryString = Replace(strQueryString, "*", "%")
-        strQueryString = Replace(strQueryString, "%%", "%")
+        Do While InStr(strQueryString, "%%") > 0
+            strQueryString = Replace(strQueryString, "%%", "%")
+        Loop
 
         ' Remove double spaces following eachother
         strQueryString = Replace(strQueryString, "  ", " ")
