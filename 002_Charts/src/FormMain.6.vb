@@ -268,21 +268,21 @@ Partial Public Class FormMain
 			ImportRoute()
 		Else If e.Button Is ToolBarButtonRouteSave Then
 			ModApplicationHandler.SaveRoute(objCurrentRoute)
-		Else if e.Button Is ToolBarButtonRouteProperties And TypeOf TreeViewRoutes.SelectedNode.Tag Is Airport Then
+		Else if e.Button Is ToolBarButtonRouteProperties AndAlso TreeViewRoutes.SelectedNode IsNot Nothing AndAlso TypeOf TreeViewRoutes.SelectedNode.Tag Is Airport Then
 			objCurrentRoute = EditRouteAirport(objCurrentRoute, Init.Framework.TreeViewRoutes.SelectedNode.Parent.Tag, CType(TreeViewRoutes.SelectedNode.Tag, Airport))
 			PrintRoute(objCurrentRoute)
-		Else if e.Button Is ToolBarButtonRouteRemove And TypeOf TreeViewRoutes.SelectedNode.Tag Is Airport Then
+		Else if e.Button Is ToolBarButtonRouteRemove AndAlso TreeViewRoutes.SelectedNode IsNot Nothing AndAlso TypeOf TreeViewRoutes.SelectedNode.Tag Is Airport Then
 			objCurrentRoute = RemoveRouteAirport(objCurrentRoute, Init.Framework.TreeViewRoutes.SelectedNode.Parent.Tag)
 			PrintRoute(objCurrentRoute)
-		Else If e.Button Is ToolBarButtonRouteAddAirport Then
+		Else If e.Button Is ToolBarButtonRouteAddAirport AndAlso TreeViewRoutes.SelectedNode IsNot Nothing Then
 			objCurrentRoute = AddRouteAirport(objCurrentRoute, Nothing, TreeViewRoutes.SelectedNode.Tag)
 			PrintRoute(objCurrentRoute)
-		Else If e.Button Is ToolBarButtonRouteProperties And TypeOf TreeViewRoutes.SelectedNode.Tag Is Route Then
+		Else If e.Button Is ToolBarButtonRouteProperties AndAlso TreeViewRoutes.SelectedNode IsNot Nothing AndAlso TypeOf TreeViewRoutes.SelectedNode.Tag Is Route Then
 			objCurrentRoute = EditRoute(objCurrentRoute)
 			If Not objCurrentRoute Is Nothing Then
 				PrintRoute(objCurrentRoute)
 			End If
-		Else if e.Button Is ToolBarButtonRouteRemove And TypeOf TreeViewRoutes.SelectedNode.Tag Is Route Then
+		Else if e.Button Is ToolBarButtonRouteRemove AndAlso TreeViewRoutes.SelectedNode IsNot Nothing AndAlso TypeOf TreeViewRoutes.SelectedNode.Tag Is Route Then
 			objCurrentRoute = RemoveRoute(objCurrentRoute)
 			PrintRoute(objCurrentRoute)
 		End If
