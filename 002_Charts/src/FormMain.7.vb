@@ -321,7 +321,7 @@ Partial Public Class FormMain
 
     Private Sub VlcControl1_PositionChanged(ByVal sender As Vlc.DotNet.Forms.VlcControl, ByVal e As Vlc.DotNet.Core.VlcEventArgs(Of Single)) Handles VlcControl1.PositionChanged
         Dim delta As Double = 1
-        If VlcControl1.Duration.TotalSeconds - VlcControl1.Time.TotalSeconds < delta Then
+        If VlcControl1.Duration.TotalSeconds > 0 AndAlso VlcControl1.Duration.TotalSeconds - VlcControl1.Time.TotalSeconds < delta Then
             ModVideoHandler.StopVideo()
         End If
     End Sub
@@ -345,6 +345,7 @@ Partial Public Class FormMain
 
     Private Sub TrackBarVideoTime_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TrackBarVideoTime.MouseDown
         If blIsBuffering Then Exit Sub
+        If Not Me.VlcControl1.IsSeekable Then Exit Sub
         VlcControl1.Pause()
     End Sub
 
