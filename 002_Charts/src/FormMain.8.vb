@@ -151,7 +151,7 @@ Partial Public Class FormMain
         End If
 
         '// Check we have at least 1 item
-        If (lvwCollection.Count < 1) Then
+        If (lvwCollection Is Nothing OrElse lvwCollection.Count < 1) Then
             ModErrorHandler.DisplayUserDialog("No items selected.", MsgBoxStyle.Exclamation, "Add Selected Items", False, Nothing, False)
             Exit Sub
         Else
