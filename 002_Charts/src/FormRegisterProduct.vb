@@ -121,7 +121,10 @@ Public Class FormRegisterProduct
 							DisplayUserDialog("Could not verify your login details. Please make sure you are entering the correct username and password." & vbNewLine & vbNewLine & _
 "If you have just created your account, also make sure you have performed e-mail activation." & vbNewLine & vbNewLine & _
 "Please visit our website to reset your password or request a new activation e-mail.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Couldn't verify account.", True, "Server sync error: " & resp.StatusCode.ToString() & ", msg: " & we.Message & ", force relogin", False)
+							resp.Close()
 						End If
+					Else
+						DisplayUserDialog("There was a problem logging in. Please try again shortly.", MsgBoxStyle.Exclamation, "Login problem", True, "Server sync error message: " & err.Message, False)
 					End If
 				End Sub)
 		End If
