@@ -43,6 +43,7 @@ Public Class FormChartBookmarksAdd
         ' so that must be this form.
         Init.BookmarksAddFolderNew = New FormChartBookmarksAddFolderNew
         Init.BookmarksAddFolderNew.ShowDialog()
+        Init.BookmarksAddFolderNew.Dispose()
     End Sub
 
     Public Sub PrintBookmarkFolders()

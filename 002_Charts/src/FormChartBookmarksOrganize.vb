@@ -127,6 +127,7 @@ ErrorHandler:
 
         BookmarksOrganizeFolderNew = New FormChartBookmarksOrganizeFolderNew
         BookmarksOrganizeFolderNew.ShowDialog()
+        BookmarksOrganizeFolderNew.Dispose()
 
     End Sub
 

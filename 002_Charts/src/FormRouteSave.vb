@@ -75,6 +75,7 @@ Public Class FormRouteSave
         ' instance.
         Init.RouteSaveFolderNew = New FormRouteSaveFolderNew
         Init.RouteSaveFolderNew.ShowDialog()
+        Init.RouteSaveFolderNew.Dispose()
     End Sub
 
     Public Sub SetHelpers()

@@ -103,6 +103,7 @@ ErrCatch:
         ' Modal, so this form stays blocked until the folder dialog closes.
         RoutesOrganizeFolderNew = New FormRoutesOrganizeFolderNew
         RoutesOrganizeFolderNew.ShowDialog()
+        RoutesOrganizeFolderNew.Dispose()
     End Sub
     Private Sub ButtonRename_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonRename.Click
         RoutesOrganizeRename = New FormRoutesOrganizeRename
