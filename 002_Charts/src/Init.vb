@@ -157,16 +157,18 @@ Module Init
         Vlc.DotNet.Core.VlcContext.StartupOptions.LogOptions.LogInFile = True
         Vlc.DotNet.Core.VlcContext.StartupOptions.LogOptions.ShowLoggerConsole = True
 
-        ' If video initialization throws, the exception is dropped and the main window still
+        ' If video initialization throws, the exception is logged below and the main window still
         ' opens.
+        Dim strVideoInitError As String = ""
         Try
             Vlc.DotNet.Core.VlcContext.Initialize()
         Catch ex As Exception
-
+            strVideoInitError = ex.ToString()
         End Try
 
         Framework = New FormMain
         SetErrorLog("Video init, stream buffer: " & strStreamBuffer)
+        If strVideoInitError.Length > 0 Then SetErrorLog("Video init failed: " & strVideoInitError)
 
         If strProxy.Length > 0 Then SetErrorLog("Video init, proxy: " & strProxy)
 
