@@ -110,7 +110,7 @@ Module ModAirportChartHandler
 
         Exit Sub
 l_ErrHandle:
-        DisplayUserDialog("The selected chart could not be loaded." + vbNewLine + vbNewLine + "Chart: " + objChart.ChartCode, MsgBoxStyle.Critical, "Load chart", True, Nothing, False)
+        DisplayUserDialog("The selected chart could not be loaded." + vbNewLine + vbNewLine + "Chart: " + If(objChart Is Nothing, "", objChart.ChartCode), MsgBoxStyle.Critical, "Load chart", True, Nothing, False)
         DeactivateAirportChartToolbar()        ' disable this toolbar entirely
 
     End Sub
@@ -253,7 +253,9 @@ l_ErrHandle:
                         ' chart, only page 0 is copied into the print document.
                         If TypeOf objChart Is AirportChart Then
                             LoadForPrinting(objChart)
-                            objDocument.Pages.Add(Init.Framework.DocumentTempPrintChart.Pages(0).Clone())
+                            If Init.Framework.DocumentTempPrintChart.HasDocument() Then
+                                objDocument.Pages.Add(Init.Framework.DocumentTempPrintChart.Pages(0).Clone())
+                            End If
                         End If
                     Next intCount
                     ' "/" in the airport name is replaced by "-" in the document title.
