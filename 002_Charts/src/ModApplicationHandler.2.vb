@@ -690,6 +690,7 @@ Partial Module ModApplicationHandler
         Dim j As Integer
         Dim intProductImageIndex As Integer
         Dim objDownloadItem As XPListview.XPListViewItem
+        Dim objSelectedItem As XPListview.XPListViewItem = Nothing
         Dim strLastID As String
         Dim strCurrentID As String
         Dim strStatus As String
@@ -720,10 +721,12 @@ Partial Module ModApplicationHandler
                 ' version.
                 If ModDatabaseHandler.DownloadQueueItemExists(odiItem.Type, odiItem.Version.ToString) Then
                     strStatus = "In download queue"
+                    strAction = ""
                     objNewColor = System.Drawing.Color.Gray
                     objNewColor2 = System.Drawing.Color.Gray
                     objNewColor3 = System.Drawing.Color.White
                 Else
+                    objNewColor = System.Drawing.Color.Empty
                     If odiItem.Type = "AIX" Then
                         strNewerIndex = ModDatabaseHandler.GetProductSetting("airportIndexVersion").ToString
                         ' The setting may carry a prefix before a dash: "x-1.2.3" becomes "1.2.3".
@@ -859,7 +862,7 @@ Partial Module ModApplicationHandler
                     i = Init.Framework.XpListViewDownloadOther.Items.Add(objDownloadItem).Index
 
                     If odiItem.ID = strLastID Then
-                        j = i
+                        objSelectedItem = objDownloadItem
                     End If
                 End If
                 strThisType = odiItem.Type
@@ -868,6 +871,7 @@ Partial Module ModApplicationHandler
 
         Init.Framework.XpListViewDownloadOther.Sort()
         Init.Framework.XpListViewDownloadOther.AutoGroupByColumn(0)
+        If Not objSelectedItem Is Nothing Then j = objSelectedItem.Index
 
         Init.Framework.XpListViewDownloadOther.ResumeLayout()
 
