@@ -200,6 +200,7 @@ Partial Module ModApplicationHandler
         If (Not zinput2 Is Nothing) Then
             ' A new stream is opened because the trial read already consumed the start of the
             ' forward-only zip stream.
+            zinput2.Close()
             zinput2 = New ZipInputStream(New FileStream(strFilePath, FileMode.Open, FileAccess.Read))
             If (objDL.Type = "APT") Then
                 zinput2.Password = pwd
@@ -226,6 +227,7 @@ Partial Module ModApplicationHandler
                 Catch ex As Exception
                     DisplayUserDialog("The old file for " & objDL.Name & " could not be deleted." & ControlChars.NewLine & ControlChars.NewLine & "File: " & Init.strDataPath & "apt\" & objDL.ExternalID.ToLower & ".apt" & ControlChars.NewLine & ControlChars.NewLine & "Error: " & ex.Message, MsgBoxStyle.Critical, "Remove old data file", True, "Error deleting file " & Init.strDataPath & "apt\" & objDL.ExternalID.ToLower & ".apt, error: " & ex.Message)
                     bRetrieveData = False
+                    zinput2.Close()
                     Return False
                 End Try
                 If bRetrieveData Then
@@ -240,6 +242,7 @@ Partial Module ModApplicationHandler
                 Catch ex As Exception
                     DisplayUserDialog("The old file for " & objDL.Name & " could not be deleted." & ControlChars.NewLine & ControlChars.NewLine & "File: " & Init.strDataPath & "enc\" & objDL.ExternalID.ToLower & ".enc" & ControlChars.NewLine & ControlChars.NewLine & "Error: " & ex.Message, MsgBoxStyle.Critical, "Remove old data file", True, "Error deleting file " & Init.strDataPath & "enc\" & objDL.ExternalID.ToLower & ".enc, error: " & ex.Message)
                     bRetrieveData = False
+                    zinput2.Close()
                     Return False
                 End Try
                 If bRetrieveData Then
@@ -253,6 +256,7 @@ Partial Module ModApplicationHandler
                 Catch ex As Exception
                     DisplayUserDialog("The old file for " & objDL.Name & " could not be deleted." & ControlChars.NewLine & ControlChars.NewLine & "File: " & Init.strDataPath & "vid\" & objDL.ExternalID.ToLower & ".vid" & ControlChars.NewLine & ControlChars.NewLine & "Error: " & ex.Message, MsgBoxStyle.Critical, "Remove old data file", True, "Error deleting file " & Init.strDataPath & "vid\" & objDL.ExternalID.ToLower & ".vid, error: " & ex.Message)
                     bRetrieveData = False
+                    zinput2.Close()
                     Return False
                 End Try
                 If bRetrieveData Then
@@ -266,6 +270,7 @@ Partial Module ModApplicationHandler
                 Catch ex As Exception
                     DisplayUserDialog("The old file for index.enc could not be deleted." & ControlChars.NewLine & ControlChars.NewLine & "File: " & Init.strDataPath & "enc\index.enc" & ControlChars.NewLine & ControlChars.NewLine & "Error: " & ex.Message, MsgBoxStyle.Critical, "Remove old data file", True, "Error deleting file " & Init.strDataPath & "enc\index.enc, error: " & ex.Message)
                     bRetrieveData = False
+                    zinput2.Close()
                     Return False
                 End Try
                 If bRetrieveData Then
@@ -284,6 +289,7 @@ Partial Module ModApplicationHandler
             entry = zinput2.GetNextEntry
         Catch ex As Exception
             DisplayUserDialog("The downloaded file for " & objDL.Name & " could not be opened." & ControlChars.NewLine & ControlChars.NewLine & "File: " & strFilePath & ControlChars.NewLine & ControlChars.NewLine & "Error: " & ex.Message, MsgBoxStyle.Critical, "Decrypt downloaded file", True, "Error decrypting download file " & strFilePath & ", error: " & ex.Message)
+            zinput2.Close()
             Return False
         End Try
 
@@ -392,6 +398,7 @@ Partial Module ModApplicationHandler
                                 IO.File.Move(Init.strAppPath & entry.Name, Init.strAppPath & entry.Name & "_bak" & ParseNumericOnString(DateTime.Now.ToString))
                             Catch ex As Exception
                                 ModErrorHandler.SetErrorLog("Error moving file " & Init.strAppPath & entry.Name & " to " & Init.strAppPath & entry.Name & "_bak" & ParseNumericOnString(DateTime.Now.ToString) & ", error: " & ex.Message)
+                                zinput2.Close()
                                 Return False
                             End Try
                         End If
@@ -406,16 +413,21 @@ Partial Module ModApplicationHandler
                             fsOutput.Close()
                         Catch ex As IOException
                             ModErrorHandler.SetErrorLog("Error writing file " & Init.strAppPath & entry.Name & ", error: " & ex.Message)
+                            If (Not fsOutput Is Nothing) Then
+                                fsOutput.Close()
+                            End If
                         End Try
                     End If
                 End If
             End If
             Try
-                ' An error while advancing ends the loop as if the archive had ended, and the
-                ' method still returns True.
+                ' An error while advancing is logged, and the method returns False.
                 entry = zinput2.GetNextEntry
             Catch ex As Exception
                 entry = Nothing
+                ModErrorHandler.SetErrorLog("Error reading next entry in " & strFilePath & ", error: " & ex.Message)
+                zinput2.Close()
+                Return False
             End Try
         Loop
 
