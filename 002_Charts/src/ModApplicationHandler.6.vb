@@ -1104,10 +1104,6 @@ Partial Module ModApplicationHandler
                     End If
                 End If
 
-                objTn.ImageIndex = 56
-                objTn.SelectedImageIndex = 56
-
-
                 objTn.Tag = objVideo
                 objTn.Text = objTn.Text.Replace(" - downloading...", "") 'strip 'downloading..' from treenode text
 
