@@ -395,7 +395,7 @@ catchError:
             objAirport.Country = objCountry
             objAirport.Local = CBool(objOleDbDataReader.Item("isLocal"))
             objAirport.Source = objOleDbDataReader.Item("source").ToString
-            objAirport.LatestVersion = objAirport.BatchNumber
+            objAirport.LatestVersion = If(TypeOf objOleDbDataReader.Item("latestVersion") Is DBNull, objAirport.BatchNumber, CInt(objOleDbDataReader.Item("latestVersion")))
             GetAirportByICAOCode = objAirport
         Else
             GetAirportByICAOCode = Nothing
@@ -614,10 +614,10 @@ catchError:
             objOleDbCommand.CommandText = "DELETE FROM tblRouteAirport WHERE routeID = " & intRouteID
             objOleDbCommand.ExecuteNonQuery()
         Else
-            ' The INSERT above does not return the new key, so the route just added is taken to be
-            ' the tblRoute row with the latest dateCreated. That id keys the alternates below and
-            ' is written back into objRoute. If tblRoute is empty, intRouteID stays 0.
-            objOleDbCommand.CommandText = "SELECT TOP 1 routeID FROM tblRoute ORDER BY dateCreated DESC"
+            ' The INSERT above does not return the new key, so it is read back through @@IDENTITY
+            ' on the same connection. That id keys the alternates below and is written back into
+            ' objRoute. If no row comes back, intRouteID stays 0.
+            objOleDbCommand.CommandText = "SELECT @@IDENTITY AS routeID"
             objOleDbDataReader = objOleDbCommand.ExecuteReader()
             If objOleDbDataReader.HasRows() Then
                 objOleDbDataReader.Read()

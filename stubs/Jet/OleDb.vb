@@ -303,6 +303,7 @@ Namespace Global.System.Data.OleDb
         Private Shared ReadOnly rxGuidLiteral As New Regex("^'\{([0-9A-Fa-f]{8}-[0-9A-Fa-f]{4}-[0-9A-Fa-f]{4}-[0-9A-Fa-f]{4}-[0-9A-Fa-f]{12})\}'$")
         Private Shared ReadOnly rxGuid As New Regex("\{([0-9A-Fa-f]{8}-[0-9A-Fa-f]{4}-[0-9A-Fa-f]{4}-[0-9A-Fa-f]{4}-[0-9A-Fa-f]{12})\}")
         Private Shared ReadOnly rxDeleteStar As New Regex("\bDELETE\s+\*\s+FROM\b", RegexOptions.IgnoreCase)
+        Private Shared ReadOnly rxIdentity As New Regex("@@IDENTITY\b", RegexOptions.IgnoreCase)
         Private Shared ReadOnly rxTop As New Regex("^(\s*SELECT\s+)TOP\s+(\d+)\s+", RegexOptions.IgnoreCase)
         Private Shared ReadOnly rxLastOrderTerm As New Regex("\bORDER\s+BY\s+(?:.*,\s*)?(?:(\w+)\.)?\w+(?:\s+(ASC|DESC))?\s*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
 
@@ -335,12 +336,12 @@ Namespace Global.System.Data.OleDb
         End Function
 
         ''' <summary>
-        ''' Translates SQL text outside string literals: positional ? markers, bare {GUID} values
-        ''' and DELETE * FROM.
+        ''' Translates SQL text outside string literals: positional ? markers, bare {GUID} values,
+        ''' DELETE * FROM and @@IDENTITY.
         ''' </summary>
         Private Shared Function TranslateCode(ByVal strCode As String, ByRef intParameter As Integer) As String
             Dim sbCode As New StringBuilder
-            For Each chCode As Char In rxDeleteStar.Replace(rxGuid.Replace(strCode, "'$1'"), "DELETE FROM")
+            For Each chCode As Char In rxIdentity.Replace(rxDeleteStar.Replace(rxGuid.Replace(strCode, "'$1'"), "DELETE FROM"), "last_insert_rowid()")
                 If chCode = "?"c Then
                     intParameter += 1
                     sbCode.Append("@p").Append(intParameter)
