@@ -192,8 +192,8 @@ ErrorHandler:
 
         ' VB Split returns one empty element for an empty string, and empty elements for repeated
         ' spaces. Each array therefore has at least one entry, and the Length checks below are
-        ' always true. An empty token becomes "%%", which still drops rows whose searched column
-        ' is null.
+        ' always true. Empty chart tokens add no condition. An empty airport or country token
+        ' becomes "%%", which still drops rows whose searched column is null.
         strChartTextArray = Split(strChartText, " ")
         strAirportTextArray = Split(strAirportText, " ")
         strCountryTextArray = Split(strCountryText, " ")
@@ -208,8 +208,10 @@ ErrorHandler:
 
             For intStart = 0 To strChartTextArray.Length - 1
 
-                strSQL = strSQL & " AND ch.chartSlipInfo LIKE ?"
-                lstParameters.Add(FormatLikeValue(strChartTextArray(intStart)))
+                If Len(strChartTextArray(intStart)) > 0 Then
+                    strSQL = strSQL & " AND ch.chartSlipInfo LIKE ?"
+                    lstParameters.Add(FormatLikeValue(strChartTextArray(intStart)))
+                End If
 
             Next
 
