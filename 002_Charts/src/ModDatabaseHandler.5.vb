@@ -490,7 +490,11 @@ ErrorHandler:
         ' The item currently being downloaded is excluded from both the SELECT and the DELETE, so
         ' its row and files stay in place while it is in progress.
         If Not strDownloadIDIgnore.Length = 0 Then strQuery = strQuery & "d.downloadID <> {" & strDownloadIDIgnore & "} AND "
-        strQuery = strQuery & "d.downloadStatus = " & intStatus
+        If intStatus = 1000 Then
+            strQuery = strQuery & "1 = 1"
+        Else
+            strQuery = strQuery & "d.downloadStatus = " & intStatus
+        End If
 
         'Execute query and denote which files to keep in queue
         objDownloadCommand = New OleDbCommand
