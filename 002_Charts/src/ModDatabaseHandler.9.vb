@@ -56,6 +56,7 @@ errorhandler:
 #End Region
 
 #Region "VIDEO HANDLING"
+    Private fntVideoLeaf As Font 'Shared regular font for video leaf nodes
     ''' <summary>
     ''' Only HasRows decides the result. The Read call does not change it.
     ''' </summary>
@@ -281,6 +282,8 @@ errorhandler:
         ' Nodes are rebuilt from scratch on every call. BeginUpdate above keeps the tree from
         ' repainting while it refills.
         Framework.TreeViewVideos.Nodes.Clear()
+        If fntVideoLeaf IsNot Nothing Then fntVideoLeaf.Dispose()
+        fntVideoLeaf = New Font(Framework.TreeViewVideos.Font, FontStyle.Regular)
         grpPrevious = ""
         While objDatabaseDataReader.Read()
             'Does the current row start a new batch?
@@ -289,7 +292,7 @@ errorhandler:
             ' Parent nodes are created each time the group value changes from the previous row.
             ' This groups correctly only because the query is ordered by the same column, so equal
             ' values arrive together. Each leaf goes under the most recently added parent.
-            If Not grpValue = grpPrevious Then
+            If Not grpValue = grpPrevious OrElse intParentIndex = -1 Then
                 'If so, create a parent note to group children
                 intParentIndex += 1
 
@@ -345,7 +348,7 @@ errorhandler:
 
             'Create child (leaf) node
             Dim objLeafNode As TreeNode = New TreeNode
-            objLeafNode.NodeFont = New Font(Framework.TreeViewVideos.Font, FontStyle.Regular)
+            objLeafNode.NodeFont = fntVideoLeaf
 
             ' VB And binds tighter than Or, so this reads (blocked and not legacy) Or (no
             ' subscription and not local). And/Or do not short-circuit, so BlockedDemoAccess and
@@ -467,9 +470,12 @@ errorhandler:
             ' No online index lookup is made here, so LatestVersion equals Version and the video
             ' never reports an update.
             localVideo.LatestVersion = localVideo.Version
-            ' Unlike PrintVideoList, a null isStreaming is not tested here, so it raises an error
-            ' and goes to errorhandler.
-            localVideo.IsStreaming = CBool(objDatabaseDataReader("isStreaming"))
+            ' As in PrintVideoList, a null isStreaming is treated as not streaming.
+            If IsDBNull(objDatabaseDataReader("isStreaming")) Then
+                localVideo.IsStreaming = False
+            Else
+                localVideo.IsStreaming = CBool(objDatabaseDataReader("isStreaming"))
+            End If
         End If
 
         'Close and make return value

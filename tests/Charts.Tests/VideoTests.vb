@@ -84,4 +84,14 @@ Public Class VideoTests
         Assert.False(File.Exists(Init.strDataPath & ModApplicationHandler.GetTemporaryVideoName(objVideo)))
     End Sub
 
+    <Fact>
+    Public Sub AVideoWithoutACategoryIsListedUnderItsOwnGroup()
+        TestApp.Start()
+        ModDatabaseHandler.CreateVideo(New Video("VIDNOCAT", "No category", "", 4, 90, 1, 1, "2020-01-01", "", "Author", "", "", 1, True, False))
+
+        ModDatabaseHandler.PrintVideoList("videoCategory")
+
+        Assert.Equal({"VIDNOCAT"}, Init.Framework.TreeViewVideos.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
+    End Sub
+
 End Class
