@@ -16,7 +16,7 @@ Module ModDownloadHandler
         dlItem = ModDatabaseHandler.GetDownloadItem(strDownloadID)
         dlRow = GetDownloadTableRow(strDownloadID)
 
-        If dlItem Is Nothing Then
+        If dlItem Is Nothing AndAlso dlRow IsNot Nothing Then
             dlRow.Cells(3).Text = "Failed"
             dlRow.Cells(4).Text = "Download item has been removed"
             dlRow.Cells(2).Data = 0
@@ -51,8 +51,8 @@ Module ModDownloadHandler
                     Dim ErrNum As Integer
                     SecEx = CType(ex, Security.SecurityException)
 
-                    ErrNum = ErrorNumber(SecEx)
-                    DownloadFailed("(" & ErrNum & ") " & SecEx.Message, SecEx.InnerException.ToString, SecEx.StackTrace.ToString)
+                    ErrNum = (2 ^ 31 + Marshal.GetHRForException(SecEx)) Mod 2 ^ 16
+                    DownloadFailed("(" & ErrNum & ") " & SecEx.Message, If(SecEx.InnerException Is Nothing, "", SecEx.InnerException.ToString), SecEx.StackTrace.ToString)
                     DownloadQueueProcessRow = Nothing
 
                 Catch ex As COMException
@@ -324,6 +324,12 @@ Module ModDownloadHandler
                 oStream = Nothing
             Catch ex As Exception
                 DisplayUserDialog("The file could not be saved." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Err.Description, MsgBoxStyle.Exclamation, "SaveDownloadLogFile", True, Nothing, False)
+                If oStream IsNot Nothing Then
+                    Try
+                        oStream.Close()
+                    Catch
+                    End Try
+                End If
             End Try
 
         End If
