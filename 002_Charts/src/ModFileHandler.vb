@@ -115,6 +115,7 @@ Module ModFileHandler
         If Not objZipInputStream Is Nothing Then
             ' The file is reopened from the start. ZipInputStream is forward-only, and the probe
             ' has already moved past the first entry, which may be the chart itself.
+            objZipInputStream.Close()
             objZipInputStream = New ZipInputStream(New FileStream(strAirportChartPath, FileMode.Open, FileAccess.Read))
             objZipInputStream.Password = strKey2
 
@@ -292,6 +293,7 @@ Module ModFileHandler
 
         ' Initialize the Zip extractor object, try to open the file as read only
         If Not objZipInputStream Is Nothing Then
+            objZipInputStream.Close()
             objZipInputStream = New ZipInputStream(New FileStream(strEnrouteChartPath, FileMode.Open, FileAccess.Read))
             If objChart.ChartRegion = "_IDX" Then
                 ' The index archive always uses this fixed password. The probe result is ignored
@@ -446,6 +448,7 @@ Module ModFileHandler
 
         ' Initialize the Zip extractor object, try to open the file as read only
         If Not objZipInputStream Is Nothing Then
+            objZipInputStream.Close()
             objZipInputStream = New ZipInputStream(New FileStream(strVideoPath, FileMode.Open, FileAccess.Read))
             objZipInputStream.Password = strKey2
 
@@ -526,7 +529,7 @@ Module ModFileHandler
         Dim strParamName As String
         Dim strInputLine As String
         Dim blReturnNothing As Boolean
-        Dim objStreamReader As StreamReader
+        Dim objStreamReader As StreamReader = Nothing
 
         Try
             ' Create the StreamReader object
@@ -645,6 +648,7 @@ Module ModFileHandler
             End If
 
         Catch ex As Exception
+            If Not objStreamReader Is Nothing Then objStreamReader.Close()
             ' File could not be opened
             DisplayUserDialog("An error occurred while importing the route." & vbNewLine & vbNewLine & "The file could not be opened.", MsgBoxStyle.Critical, "Import Route", False, Nothing, False)
             ' Any exception, including one raised by the parsing above, is reported to the user as
@@ -1034,7 +1038,7 @@ Module ModFileHandler
 
             ' Write node
             sContent = sContent & "    <Placemark>" & vbNewLine
-            sContent = sContent & "      <name>" & FormatAirportName(New Airport("", "", objDataRow("cityName").ToString, objDataRow("airportName").ToString, Nothing, 0, 0, 0, False)) & " (" & objDataRow("icaoCode").ToString & ")</name>" & vbNewLine
+            sContent = sContent & "      <name>" & System.Security.SecurityElement.Escape(FormatAirportName(New Airport("", "", objDataRow("cityName").ToString, objDataRow("airportName").ToString, Nothing, 0, 0, 0, False)) & " (" & objDataRow("icaoCode").ToString & ")") & "</name>" & vbNewLine
             sContent = sContent & "      <description>ICAO Code: " & objDataRow("icaoCode").ToString & vbNewLine & "<br/>IATA Code: " & objDataRow("iataCode").ToString & vbNewLine & "<br/>Longest Runway: " & objDataRow("longestRunway") & " m</description>" & vbNewLine
 
             ' Set the style
@@ -1585,7 +1589,7 @@ Module ModFileHandler
                         If objZipEntry.Name = "app.data" Then
                             ' The database is staged as app.data_REVISED and the live app.data is
                             ' left untouched.
-                            objOutputStream = New FileStream(strAppPath & "db\app.data_REVISED", FileMode.OpenOrCreate, FileAccess.Write)
+                            objOutputStream = New FileStream(strAppPath & "db\app.data_REVISED", FileMode.Create, FileAccess.Write)
                         Else
                             ' Entry names carry a folder prefix, e.g. "apt\eham.apt". They must
                             ' resolve inside strDataPath before anything is written.
@@ -1626,6 +1630,8 @@ Module ModFileHandler
                 intFileCount = intFileCount + 1
 
             End While
+
+            objZipInputStream.Close()
 
         End If
 
@@ -1684,6 +1690,14 @@ Module ModFileHandler
             GenericProgress.Show()
             GenericProgress.UpdateProgress(0, "Initializing...")
 
+            ' Test every entry before the existing airport files are removed
+            If objZipFile.TestArchive(True) = False Then
+                objZipFile.Close()
+                GenericProgress.CloseMe()
+                DisplayUserDialog("The airport database file could not be read. It may be damaged or connected to a different account.", MsgBoxStyle.Exclamation, "Open airport database", True, Nothing, False)
+                Exit Sub
+            End If
+
             ' Clean the existing airport files
             DeleteAirportDataFiles()
 
@@ -1711,7 +1725,7 @@ Module ModFileHandler
 
                         ' Initialize the stream
                         If objZipEntry.Name = "app.data" Then
-                            objOutputStream = New FileStream(strAppPath & "db\app.data_REVISED", FileMode.OpenOrCreate, FileAccess.Write)
+                            objOutputStream = New FileStream(strAppPath & "db\app.data_REVISED", FileMode.Create, FileAccess.Write)
                         Else
                             If Not IsPathInsideFolder(strDataPath, strDataPath & objZipEntry.Name) Then
                                 Throw New IOException("Entry name points outside the data folder: " & objZipEntry.Name)
@@ -1737,6 +1751,8 @@ Module ModFileHandler
                 End Try
 
             Next
+
+            objZipFile.Close()
 
         End If
 
@@ -1897,6 +1913,8 @@ Module ModFileHandler
                 End Try
 
             Next
+
+            objZipFile.Close()
 
         End If
 

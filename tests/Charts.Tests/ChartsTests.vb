@@ -203,7 +203,7 @@ Public Class ChartsTests
     End Sub
 
     ''' <summary>While alive, closes each message box and subscription offer and keeps its title.</summary>
-    Private Shared Function CloseDialogs(ByVal lstTitles As List(Of String)) As IDisposable
+    Friend Shared Function CloseDialogs(ByVal lstTitles As List(Of String)) As IDisposable
         Return New Threading.Timer(Sub()
                                        For Each objForm As Form In Application.OpenForms.Cast(Of Form).ToArray
                                            If (objForm.GetType.Name = "MessageBoxForm" Or TypeOf objForm Is FormInfoSubscription) AndAlso objForm.IsHandleCreated AndAlso Not lstTitles.Contains(objForm.Text) Then

@@ -38,8 +38,13 @@ Public Class SecurityTests
         ModFileHandler.GenerateAirportExportFile(strExport)
 
         Init.Framework.strUserName = "pilot.two"
-        ModFileHandler.ReadAirportImportFile2(strExport)
-        Assert.False(File.Exists(strAirportFile))
+        Dim lstTitles As New List(Of String)
+        Using ChartsTests.CloseDialogs(lstTitles)
+            ModFileHandler.ReadAirportImportFile2(strExport)
+        End Using
+        Assert.Contains(lstTitles, Function(t) t.EndsWith("Open airport database"))
+        Assert.Equal(New Byte() {1, 2, 3}, File.ReadAllBytes(strAirportFile))
+        File.Delete(strAirportFile)
 
         Init.Framework.strUserName = "pilot.one"
         ModFileHandler.ReadAirportImportFile2(strExport)
