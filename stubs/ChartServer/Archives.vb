@@ -1,5 +1,5 @@
 ' Part of the chart server stand-in: builds the download archives from the catalogue, in the
-' formats the program installs (ModApplicationHandler.4.vb/.5.vb) and reads (ModFileHandler.vb):
+' formats the program installs (ModApplicationHandler.Install.vb and .IndexXml.vb) and reads (ModFileHandler.vb):
 ' - item archives (apt/<ICAO>.zip, enc/<code>.zip, vid/<code>.zip): the payload entries first,
 '   stored without zip encryption because the install path and the reading path open them with
 '   different keys (chart entries are <code>.ndac: IV and AES-256-CBC under SHA256 of the chart

@@ -133,7 +133,7 @@ End Namespace
 
 Namespace Vlc.DotNet.Core.Interops
     ''' <summary>
-    ''' FormMain.3.vb imports this namespace but uses no type of it; this empty type only makes it exist.
+    ''' FormMain.Variables.vb imports this namespace but uses no type of it; this empty type only makes it exist.
     ''' </summary>
     Public NotInheritable Class NamespaceInfo
         Private Sub New()
