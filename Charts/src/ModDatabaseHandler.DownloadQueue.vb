@@ -477,7 +477,7 @@ ErrorHandler:
         Dim strQuery As String
 
         'Get download ID currently being downloaded (if any)
-        Dim arrKeepFiles(-1) As String
+        Dim arrRemoveFiles(-1) As String
         Dim strDownloadIDIgnore As String = ""
         If Not ModDownloadHandler.DownloadQueueProcessRow Is Nothing Then
             strDownloadIDIgnore = ModDownloadHandler.DownloadQueueProcessRow.Tag.ToString
@@ -496,7 +496,7 @@ ErrorHandler:
             strQuery = strQuery & "d.downloadStatus = " & intStatus
         End If
 
-        'Execute query and denote which files to keep in queue
+        'Execute query and denote which files to remove
         objDownloadCommand = New OleDbCommand
         With objDownloadCommand
             .Connection = New OleDbConnection(strCon)
@@ -507,8 +507,8 @@ ErrorHandler:
         ' The matching IDs are collected before the DELETE runs, because the rows no longer exist
         ' afterwards. The array grows by one slot per row, so no matches leaves it empty.
         While objData.Read
-            ReDim Preserve arrKeepFiles(arrKeepFiles.Length)
-            arrKeepFiles(arrKeepFiles.Length - 1) = objData.Item("downloadID").ToString
+            ReDim Preserve arrRemoveFiles(arrRemoveFiles.Length)
+            arrRemoveFiles(arrRemoveFiles.Length - 1) = objData.Item("downloadID").ToString
         End While
         objData.Close()
 
@@ -536,7 +536,7 @@ ErrorHandler:
         objDownloadCommand = Nothing
 
         'Delete unreferenced files
-        ModFileHandler.RemoveDownloadFiles(arrKeepFiles)
+        ModFileHandler.RemoveDownloadFiles(arrRemoveFiles)
 
         Exit Sub
 
