@@ -21,38 +21,38 @@ Public Class FormRoutesOrganize
     Public Sub PrintRoutes()
 
         'Add top-level folder
-        Dim RoutesDummy As RouteFolder
+        Dim objRootFolder As RouteFolder
         ' This root folder object exists only to tag the top node. The same 0 is passed to
         ' PrintRouteFoldersForRoutesOrganize below.
-        RoutesDummy = New RouteFolder(0, 0, "Routes", Now())
-        Dim NodeDummy As New TreeNode
-        NodeDummy.Text = "Routes"
-        NodeDummy.Tag = RoutesDummy
-        NodeDummy.ImageIndex = 0
-        NodeDummy.SelectedImageIndex = 1
+        objRootFolder = New RouteFolder(0, 0, "Routes", Now())
+        Dim objRootNode As New TreeNode
+        objRootNode.Text = "Routes"
+        objRootNode.Tag = objRootFolder
+        objRootNode.ImageIndex = 0
+        objRootNode.SelectedImageIndex = 1
 
         ' Clearing first lets this run again after a delete without duplicating nodes.
         TreeViewRoutes.Nodes.Clear()
 
         'Add rest of the tree
-        PrintRouteFoldersForRoutesOrganize(0, NodeDummy)
-        PrintRoutesForRoutesOrganize(NodeDummy)
+        PrintRouteFoldersForRoutesOrganize(0, objRootNode)
+        PrintRoutesForRoutesOrganize(objRootNode)
 
-        'Expand entire tree and then select NodeDummy
+        'Expand entire tree and then select objRootNode
         TreeViewRoutes.ExpandAll()
         TreeViewRoutes.Select()
 
     End Sub
     Private Sub TreeViewRoutes_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeViewRoutes.AfterSelect
-        ' DummyTag is Object, so Departure, RouteName and the other members are bound at run time.
+        ' objTag is Object, so Departure, RouteName and the other members are bound at run time.
         ' A missing member or a Nothing Country jumps to ErrCatch.
         On Error GoTo ErrCatch
-        Dim DummyTag As Object, DummyStr As String, DummyStrDep As String, DummyStrDes As String
+        Dim objTag As Object, strDetails As String, strDeparture As String, strDestination As String
 
-        DummyTag = e.Node.Tag
-        DummyStr = ""
-        DummyStrDep = ""
-        DummyStrDes = ""
+        objTag = e.Node.Tag
+        strDetails = ""
+        strDeparture = ""
+        strDestination = ""
 
         ' Nodes(0) is taken as the root "Routes" folder, which cannot be moved, renamed or
         ' deleted. Its buttons are disabled and no details are shown.
@@ -72,21 +72,21 @@ Public Class FormRoutesOrganize
         If TypeOf e.Node.Tag Is Route Then          'Route selected
 
             ' A route may have no departure or destination. That line then shows only its label.
-            If DummyTag.Departure IsNot Nothing Then DummyStrDep = FormatAirportName(DummyTag.Departure) & ", " & DummyTag.Departure.Country.CountryName
-            If DummyTag.Destination IsNot Nothing Then DummyStrDes = FormatAirportName(DummyTag.Destination) & ", " & DummyTag.Destination.Country.CountryName
-            DummyStr += "Route name: " & DummyTag.RouteName & vbNewLine
-            DummyStr += "Departure: " & DummyStrDep & vbNewLine
-            DummyStr += "Destination: " & DummyStrDes & vbNewLine
-            DummyStr += "Date created: " & DummyTag.DateCreated & vbNewLine
+            If objTag.Departure IsNot Nothing Then strDeparture = FormatAirportName(objTag.Departure) & ", " & objTag.Departure.Country.CountryName
+            If objTag.Destination IsNot Nothing Then strDestination = FormatAirportName(objTag.Destination) & ", " & objTag.Destination.Country.CountryName
+            strDetails += "Route name: " & objTag.RouteName & vbNewLine
+            strDetails += "Departure: " & strDeparture & vbNewLine
+            strDetails += "Destination: " & strDestination & vbNewLine
+            strDetails += "Date created: " & objTag.DateCreated & vbNewLine
 
-            LabelDetails.Text = DummyStr
+            LabelDetails.Text = strDetails
 
         ElseIf TypeOf e.Node.Tag Is RouteFolder Then        'Folder selected
 
-            DummyStr += "Folder name: " & DummyTag.FolderName & vbNewLine
-            DummyStr += "Date created: " & DummyTag.DateCreated & vbNewLine
+            strDetails += "Folder name: " & objTag.FolderName & vbNewLine
+            strDetails += "Date created: " & objTag.DateCreated & vbNewLine
 
-            LabelDetails.Text = DummyStr
+            LabelDetails.Text = strDetails
         Else
             DisplayUserDialog("An error occurred while displaying route information.", MsgBoxStyle.Critical, "Display Route Information", True, Err.Number & " " & Err.Description & "> Node index: " & e.Node.Index, False)
 

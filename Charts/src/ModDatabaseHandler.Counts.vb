@@ -468,7 +468,7 @@ err_:
         Dim objChart As EnrouteChart
         Dim objSelectedChart As EnrouteChart
         Dim objNode As TreeNode
-        Dim objDummyNode As TreeNode
+        Dim objChartNode As TreeNode
         Dim intRegionNodeIndex As Integer = -1
         Dim strChartRegion As String
         Dim strLastChartRegion As String = ""
@@ -577,8 +577,8 @@ err_:
             ' True, and zero gives False.
             blInDLQueue = dbDataReader.Item("isInDLQueue") 'in download queue
 
-            objDummyNode = New TreeNode
-            objDummyNode.NodeFont = New Font(Init.Framework.TreeViewCountries.Font, FontStyle.Regular)
+            objChartNode = New TreeNode
+            objChartNode.NodeFont = New Font(Init.Framework.TreeViewCountries.Font, FontStyle.Regular)
 
             'UI cue of this chart's state: in download queue, local or just online in online index, ...
             '...current, new version available online, not available online, ...
@@ -586,37 +586,37 @@ err_:
 
             If BlockedDemoAccess(objChart) And Not GrantLegacyAccess(objChart) Or _
                Init.Framework.blSubscription = False And objChart.Local = False Then
-                objDummyNode.ImageIndex = 63
-                objDummyNode.SelectedImageIndex = 63
+                objChartNode.ImageIndex = 63
+                objChartNode.SelectedImageIndex = 63
             ElseIf blInDLQueue = True Then
-                objDummyNode.ImageIndex = 55
-                objDummyNode.SelectedImageIndex = 55
+                objChartNode.ImageIndex = 55
+                objChartNode.SelectedImageIndex = 55
             ElseIf objChart.Local = False Then  'online index chart
-                objDummyNode.ImageIndex = 39            'online
-                objDummyNode.SelectedImageIndex = 39
+                objChartNode.ImageIndex = 39            'online
+                objChartNode.SelectedImageIndex = 39
             ElseIf strChartRegion = "_IDX" Then
-                objDummyNode.ImageIndex = 50
-                objDummyNode.SelectedImageIndex = 50
+                objChartNode.ImageIndex = 50
+                objChartNode.SelectedImageIndex = 50
             ElseIf objChart.LatestVersion > objChart.BatchNumber Then
-                objDummyNode.ImageIndex = 57
-                objDummyNode.SelectedImageIndex = 57
+                objChartNode.ImageIndex = 57
+                objChartNode.SelectedImageIndex = 57
             ElseIf objChart.LatestVersion = 0 Then  'exists in local db but not online
-                objDummyNode.ImageIndex = 2
-                objDummyNode.SelectedImageIndex = 2
+                objChartNode.ImageIndex = 2
+                objChartNode.SelectedImageIndex = 2
             Else                                                ' = objChart.LatestVersion <= objChart.BatchNumber
-                objDummyNode.ImageIndex = 56
-                objDummyNode.SelectedImageIndex = 56
+                objChartNode.ImageIndex = 56
+                objChartNode.SelectedImageIndex = 56
             End If
 
-            objDummyNode.Tag = objChart
-            objDummyNode.Text = objChart.ChartName
+            objChartNode.Tag = objChart
+            objChartNode.Text = objChart.ChartName
 
-            If blInDLQueue = True Then objDummyNode.Text = objDummyNode.Text & " - downloading..."
+            If blInDLQueue = True Then objChartNode.Text = objChartNode.Text & " - downloading..."
             ' The chart code is set as the node key so the node can be looked up by code in the
             ' tree.
-            objDummyNode.Name = objChart.ChartCode
-            Init.Framework.TreeViewEnrouteCharts.Nodes(intRegionNodeIndex).Nodes.Add(objDummyNode)
-            objDummyNode = Nothing
+            objChartNode.Name = objChart.ChartCode
+            Init.Framework.TreeViewEnrouteCharts.Nodes(intRegionNodeIndex).Nodes.Add(objChartNode)
+            objChartNode = Nothing
             strLastChartRegion = strChartRegion
         Loop
 
