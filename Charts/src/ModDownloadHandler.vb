@@ -47,21 +47,17 @@ Module ModDownloadHandler
                     End If
 
                 Catch ex As System.Security.SecurityException
-                    Dim SecEx As System.Security.SecurityException
                     Dim ErrNum As Integer
-                    SecEx = CType(ex, Security.SecurityException)
 
-                    ErrNum = (2 ^ 31 + Marshal.GetHRForException(SecEx)) Mod 2 ^ 16
-                    DownloadFailed("(" & ErrNum & ") " & SecEx.Message, If(SecEx.InnerException Is Nothing, "", SecEx.InnerException.ToString), SecEx.StackTrace.ToString)
+                    ErrNum = (2 ^ 31 + Marshal.GetHRForException(ex)) Mod 2 ^ 16
+                    DownloadFailed("(" & ErrNum & ") " & ex.Message, If(ex.InnerException Is Nothing, "", ex.InnerException.ToString), ex.StackTrace.ToString)
                     DownloadQueueProcessRow = Nothing
 
                 Catch ex As COMException
-                    Dim COMEx As COMException
                     Dim ErrNum As Integer
-                    COMEx = CType(ex, COMException)
 
-                    ErrNum = ErrorNumber(COMEx)
-                    DownloadFailed("(" & ErrNum & ") " & COMEx.Message, If(COMEx.InnerException Is Nothing, "", COMEx.InnerException.ToString), COMEx.StackTrace.ToString)
+                    ErrNum = ErrorNumber(ex)
+                    DownloadFailed("(" & ErrNum & ") " & ex.Message, If(ex.InnerException Is Nothing, "", ex.InnerException.ToString), ex.StackTrace.ToString)
                     DownloadQueueProcessRow = Nothing
 
                 Catch ex As Exception
