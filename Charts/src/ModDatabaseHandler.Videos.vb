@@ -57,6 +57,7 @@ errorhandler:
 
 #Region "VIDEO HANDLING"
     Private fntVideoLeaf As Font 'Shared regular font for video leaf nodes
+    Private fntVideoGroup As Font 'Shared bold font for video group nodes
     ''' <summary>
     ''' Only HasRows decides the result. The Read call does not change it.
     ''' </summary>
@@ -284,6 +285,8 @@ errorhandler:
         Framework.TreeViewVideos.Nodes.Clear()
         If fntVideoLeaf IsNot Nothing Then fntVideoLeaf.Dispose()
         fntVideoLeaf = New Font(Framework.TreeViewVideos.Font, FontStyle.Regular)
+        If fntVideoGroup IsNot Nothing Then fntVideoGroup.Dispose()
+        fntVideoGroup = New Font(Framework.TreeViewVideos.Font, FontStyle.Bold)
         grpPrevious = ""
         While objDatabaseDataReader.Read()
             'Does the current row start a new batch?
@@ -297,7 +300,7 @@ errorhandler:
                 intParentIndex += 1
 
                 objNode = New TreeNode
-                objNode.NodeFont = New Font(Framework.TreeViewVideos.Font, FontStyle.Bold)
+                objNode.NodeFont = fntVideoGroup
                 objNode.Tag = Nothing
                 objNode.ImageIndex = 15
                 objNode.SelectedImageIndex = 16
