@@ -49,7 +49,7 @@ Module ModDownloadHandler
                 Catch ex As System.Security.SecurityException
                     Dim ErrNum As Integer
 
-                    ErrNum = (2 ^ 31 + Marshal.GetHRForException(ex)) Mod 2 ^ 16
+                    ErrNum = ErrorNumber(ex)
                     DownloadFailed("(" & ErrNum & ") " & ex.Message, If(ex.InnerException Is Nothing, "", ex.InnerException.ToString), ex.StackTrace.ToString)
                     DownloadQueueProcessRow = Nothing
 
@@ -362,9 +362,7 @@ Module ModDownloadHandler
     End Function
 
     Private Function ErrorNumber(ByVal ex As Exception) As Integer
-        Dim ComEx As COMException
-        ComEx = CType(ex, COMException)
-        ErrorNumber = (2 ^ 31 + ComEx.ErrorCode) Mod 2 ^ 16
+        ErrorNumber = (2 ^ 31 + Marshal.GetHRForException(ex)) Mod 2 ^ 16
     End Function
 
     Sub AxHttp1_Error(ByVal eventSender As System.Object, ByVal eventArgs As AxEvlaLio._IHttpEvents_ErrorEvent)
