@@ -5,6 +5,9 @@ Partial Module ModDatabaseHandler
 
 #Region "Fields"
 
+    ' The route add tree's node to select. A field, because the folder may lie in any nested call.
+    Private objSelectedNode As TreeNode
+
 #End Region
 
 #Region "Routes/Routes Folders"
@@ -21,13 +24,13 @@ Partial Module ModDatabaseHandler
         Dim strFolderName As String
         Dim dtDateCreated As Date
 
-        Dim objChildNode, objSelectedNode As TreeNode
+        Dim objChildNode As TreeNode
 
         Dim objRouteFolder As RouteFolder
 
-        ' Starts as Nothing so the tree's selection is left unchanged when no folder in this call
-        ' matches intSelectedFolderID.
-        objSelectedNode = Nothing
+        ' The outermost call starts it as Nothing, so the tree's selection is left unchanged when no
+        ' folder at any level matches intSelectedFolderID.
+        If intParentFolderID = 0 Then objSelectedNode = Nothing
 
         Dim objCommand As New OleDbCommand()
         Dim objDataReader As OleDbDataReader

@@ -86,6 +86,17 @@ Public Class MenuTests
         objTimer.Start()
         Assert.Null(ModApplicationHandler.RemoveRoute(objOpened))
         Assert.DoesNotContain(Init.Framework.ContextMenuToolbarRoutes.MenuItems.Cast(Of MenuItem), Function(m) m.Text = "EKRN to EKCH")
+
+        ' Saving again starts in the route's folder, also two levels down.
+        CreateRouteFolder("Europe", 0)
+        Init.RouteSave = New FormRouteSave(objRoute)
+        Init.RouteSave.Show()
+        CreateRouteFolder("Denmark", CType(Init.RouteSave.TreeViewFolder.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Europe").Tag, RouteFolder).FolderID)
+        Init.RouteSave.PrintRouteFolders()
+        objRoute.Folder = Init.RouteSave.TreeViewFolder.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Europe").Nodes(0).Tag
+        Init.RouteSave.PrintRouteFolders()
+        Assert.Equal("Denmark", Init.RouteSave.TreeViewFolder.SelectedNode.Text)
+        Init.RouteSave.Close()
     End Sub
 
     <Fact>
