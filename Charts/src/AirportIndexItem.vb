@@ -33,7 +33,7 @@ Public Class AirportIndexItem
     ''' TransactionOriginID, InstallStatus and PaymentStatus are not parameters. They keep their
     ''' defaults: 0, and Chr(0) for both Chars.
     ''' </summary>
-    Public Sub New(ByVal ICAOCode As String, ByVal CountryCode As String, ByVal CountryName As String, ByVal IATACode As String, ByVal CityName As String, ByVal AirportName As String, ByVal BatchNumber As Integer, ByVal BatchNumberRestore As Integer, ByVal FileName As String, ByVal FileURLPath As String, ByVal FileURLPathRestore As String, ByVal TransactionOriginIDNew As Integer, ByVal TransactionOriginIDUpdate As Integer, ByVal TransactionOriginIDRestore As Integer, ByVal NumberOfCharts As Integer, ByVal Longitude As Decimal, ByVal Latitude As Decimal, ByVal LongestRunway As Integer, ByVal FileHash As Integer, ByVal Source As String)
+    Public Sub New(ByVal ICAOCode As String, ByVal CountryCode As String, ByVal CountryName As String, ByVal IATACode As String, ByVal CityName As String, ByVal AirportName As String, ByVal BatchNumber As Integer, ByVal BatchNumberRestore As Integer, ByVal FileName As String, ByVal FileURLPath As String, ByVal FileURLPathRestore As String, ByVal TransactionOriginIDNew As Integer, ByVal TransactionOriginIDUpdate As Integer, ByVal TransactionOriginIDRestore As Integer, ByVal NumberOfCharts As Integer, ByVal Longitude As Decimal, ByVal Latitude As Decimal, ByVal LongestRunway As Integer, ByVal FileHash As String, ByVal Source As String)
 
         Me.ICAOCode = ICAOCode
         Me.CountryCode = CountryCode
@@ -53,9 +53,7 @@ Public Class AirportIndexItem
         Me.Longitude = Longitude
         Me.Latitude = Latitude
         Me.LongestRunway = LongestRunway
-        ' FileHash arrives as an Integer and is stored as its decimal text. For example, 4096
-        ' becomes "4096".
-        Me.FileHash = CStr(FileHash)
+        Me.FileHash = FileHash
         Me.Source = Source
 
     End Sub

@@ -120,7 +120,7 @@ Public Class ChartsTests
         ModDatabaseHandler.BulkDeleteDownloadItems(1000)
         ModDatabaseHandler.DeleteAirportOnlineIndex()
         For Each strICAO As String In {"ENAT", "RJTT"}
-            ModDatabaseHandler.CreateAirportOnlineIndexItem(New AirportIndexItem(strICAO, "XX", "Country XX", "", "City", "Airport", 3, 0, strICAO & ".zip", "http://127.0.0.1:9/" & strICAO & ".zip", "", 1, 2, 3, 1, 0, 0, 0, 0, ""))
+            ModDatabaseHandler.CreateAirportOnlineIndexItem(New AirportIndexItem(strICAO, "XX", "Country XX", "", "City", "Airport", 3, 0, strICAO & ".zip", "http://127.0.0.1:9/" & strICAO & ".zip", "", 1, 2, 3, 1, 0, 0, 0, "0cc175b9c0f1b6a831c399e269772661", ""))
         Next
         ' With the queue already running, DownloadSubscription only queues.
         Init.Framework.doPerformDownloads = True
