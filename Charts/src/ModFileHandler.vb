@@ -1503,8 +1503,9 @@ Module ModFileHandler
     End Sub
 
     ''' <summary>
-    ''' Reads the archive twice. The first pass only counts entries for the progress bar, because
-    ''' ZipInputStream cannot report a count up front. The second pass extracts.
+    ''' Reads the archive twice. The first pass counts entries for the progress bar, because
+    ''' ZipInputStream cannot report a count up front, and reads each one through to check it. The
+    ''' second pass extracts.
     ''' </summary>
     Public Sub ReadAirportImportFile(ByVal sFileName As String)
         ' Purpose   : Reads the airport zip file
@@ -1538,10 +1539,20 @@ Module ModFileHandler
             ' Set the password
             objZipInputStream.Password = strSecurityPasswordString
 
-            ' Count the zip entries
-            While Not objZipInputStream.GetNextEntry Is Nothing
-                intFileCount = intFileCount + 1
-            End While
+            ' Count the zip entries. Reading each one through checks its password and CRC, so an
+            ' archive that cannot be read stops here, before the existing airport files are deleted.
+            Dim bytTestContents(4096) As Byte
+            Try
+                While Not objZipInputStream.GetNextEntry Is Nothing
+                    Do While objZipInputStream.Read(bytTestContents, 0, 4096) > 0
+                    Loop
+                    intFileCount = intFileCount + 1
+                End While
+            Catch ex As Exception
+                objZipInputStream.Close()
+                DisplayUserDialog("The airport database file could not be read. It may be damaged or connected to a different account.", MsgBoxStyle.Exclamation, "Open airport database", True, "Error reading airport database, error: " & ex.Message, False)
+                Exit Sub
+            End Try
 
             objZipInputStream.Close()
 
@@ -1550,8 +1561,8 @@ Module ModFileHandler
             GenericProgress.SetTitle("Import Airport Database")
             GenericProgress.SetProgressMaximum(intFileCount + 1)
             GenericProgress.Show()
-            ' From here on the existing airport files are already deleted. Entries that fail later
-            ' are only logged, so a partial import leaves only the entries that were written.
+            ' From here on the existing airport files are deleted. Every entry was read once above;
+            ' one that still fails to write is only logged.
             GenericProgress.UpdateProgress(0, "Initializing...")
 
             ' Clean the existing airport files

@@ -38,12 +38,15 @@ Public Class SecurityTests
         ModFileHandler.GenerateAirportExportFile(strExport)
 
         Init.Framework.strUserName = "pilot.two"
-        Dim lstTitles As New List(Of String)
-        Using ChartsTests.CloseDialogs(lstTitles)
-            ModFileHandler.ReadAirportImportFile2(strExport)
-        End Using
-        Assert.Contains(lstTitles, Function(t) t.EndsWith("Open airport database"))
-        Assert.Equal(New Byte() {1, 2, 3}, File.ReadAllBytes(strAirportFile))
+        ' Both readers, by index and by stream, refuse it before deleting anything.
+        For Each objRead As Action In {Sub() ModFileHandler.ReadAirportImportFile2(strExport), Sub() ModFileHandler.ReadAirportImportFile(strExport)}
+            Dim lstTitles As New List(Of String)
+            Using ChartsTests.CloseDialogs(lstTitles)
+                objRead()
+            End Using
+            Assert.Contains(lstTitles, Function(t) t.EndsWith("Open airport database"))
+            Assert.Equal(New Byte() {1, 2, 3}, File.ReadAllBytes(strAirportFile))
+        Next
         File.Delete(strAirportFile)
 
         Init.Framework.strUserName = "pilot.one"
