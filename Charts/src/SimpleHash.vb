@@ -17,16 +17,17 @@ Public Class SimpleHash
     ''' </param>
     ''' <param name="saltBytes">
     ''' Salt bytes. This parameter can be null, in which case a random salt value 
-    ''' will be generated.
+    ''' will be generated and appended to the hash bytes.
     ''' </param>
     ''' <returns>
     ''' Hash value formatted as a base64-encoded string.
     ''' </returns>
     Public Shared Function ComputeHash(ByVal plainText As String, ByVal hashAlgorithm As String, ByVal saltBytes() As Byte) As String
 
-        ' A salt made here is not returned, so the same hash can only be recomputed by callers
-        ' that pass their own salt bytes.
-        If saltBytes Is Nothing Then
+        ' A salt made here is appended to the returned hash (see below), so the hash can be
+        ' recomputed from it. A caller's own salt is not appended.
+        Dim saltGenerated As Boolean = saltBytes Is Nothing
+        If saltGenerated Then
 
             ' Define min and max len for a salt
             Dim minSaltLength As Integer = 4
@@ -68,7 +69,7 @@ Public Class SimpleHash
         Next
 
         ' Output length depends on the algorithm. MD5 gives 16 bytes (24 Base64 characters),
-        ' SHA1 gives 20 (28) and SHA256 gives 32 (44).
+        ' SHA1 gives 20 (28) and SHA256 gives 32 (44), before a generated salt is appended.
         Dim hash As HashAlgorithm
 
         ' Initialize appropriate hashing algorithm class.
@@ -91,6 +92,9 @@ Public Class SimpleHash
 
         ' Compute hash value of our plain text with appended salt.
         Dim hashBytes() As Byte = hash.ComputeHash(plainTextWithSaltBytes)
+
+        ' The generated salt follows the hash bytes, e.g. 32 SHA256 bytes and then the salt.
+        If saltGenerated Then hashBytes = hashBytes.Concat(saltBytes).ToArray()
 
         ' Convert result into a base64-encoded string.
         Dim hashValue As String = Convert.ToBase64String(hashBytes)
